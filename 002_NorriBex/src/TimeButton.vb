@@ -1,0 +1,38 @@
+Public Class TimeButton
+    Inherits System.Windows.Forms.Button
+
+    Friend WithEvents tUpDown As Timer
+
+    Private Sub TimeButton_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+
+        ' Each paint reapplies font, text, size and position, overriding designer layout.
+        Me.Font = My.Settings.buttonfont
+        Me.Text = Format(Now, "hh:mm tt")
+        Me.Width = 95
+        Me.Height = 60
+        Me.Left = 10
+        Me.Top = 494
+
+    End Sub
+
+    Private Sub tUpDown_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tUpDown.Tick
+        Me.Text = Format(Now, "hh:mm tt")
+    End Sub
+
+    Private Sub InitializeComponent()
+        '
+        'TimeButton
+        '
+        Me.SuspendLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Public Sub New()
+        tUpDown = New Timer
+        ' A 100 ms tick shows a minute change within a tenth of a second.
+        tUpDown.Interval = 100
+        tUpDown.Enabled = True
+    End Sub
+
+End Class
