@@ -606,6 +606,7 @@ Public Class SelectResequenceCarInventoryDG
                     .stsFromTrack = mclsRCMBFunction.GetFromTrackID.ToString.Trim
                     .stsFromTrackName = mclsRCMBFunction.GetFromTrackName.ToString.Trim
                     .stsLocation = mclsRCMBFunction.GetLocation.ToString.Trim
+                End With
 
                     ' Element 0 carries the header. Each grid row adds the id from grid column 1
                     ' and the value of the second-to-last column, in display order, so the grid
@@ -617,7 +618,6 @@ Public Class SelectResequenceCarInventoryDG
                         maRCMBDataHold(0).staDataLine(iCheckCount) = .Item(.Columns.Count - 2, iCheckCount).Value.ToString
                     Next
 
-                End With
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try

@@ -964,7 +964,7 @@ Module modAdmin
                                 ' 10. For example, station "NYD" becomes "NYD" followed by 4
                                 ' spaces. The padding lines columns up only for values within
                                 ' those widths.
-                                sText &= Left(maRCMBDataHold(i).staDataLine(j).ToString, 17)
+                                sText &= Strings.Left(maRCMBDataHold(i).staDataLine(j).ToString, 17)
                                 sText &= " to " & maRCMBDataHold(i).stsToStation.ToString.Trim & Space(7 - maRCMBDataHold(i).stsToStation.ToString.Trim.Length)
                                 sText &= " " & maRCMBDataHold(i).stsToTrack.ToString.Trim & Space(10 - maRCMBDataHold(i).stsToTrack.ToString.Trim.Length)
                                 sText &= " " & maRCMBDataHold(i).stsLocation.ToString.Trim

@@ -70,9 +70,10 @@ Module modMain
             htServerAddress.Add(s, 0)
             ServerAddress.Add(s)
         Next
+        ' The login form is shown, and so has its window, before the connection thread reports to it.
+        StartApplication()
         t = New Threading.Thread(AddressOf StartServerConnection)
         t.Start()
-        StartApplication()
         Application.Run()
 
     End Sub

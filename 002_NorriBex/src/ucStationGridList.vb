@@ -60,7 +60,7 @@ Public Class ucStationGridList
                     If Me.ParentForm.Name = "SelectStationPARENTDG" Then
                         objMobileIO = New MobileIO(My.Settings.DBConn)
                         If Not objMobileIO.IsInventoryDataFresh(mclsRCMBFunction.GetFromStationID(), CLng(My.Settings.InventoryUpdateHours.Trim)) Then
-                            If GenericMsgLoads(String.Format("Inventory for station {0} is missing or more than {1} hours old. Select Update Inventory to refresh the current inventory", mclsRCMBFunction.GetFromStationID().Trim, My.Settings.InventoryUpdateHours), "Update Inventory", eResultType.YesIsDefault) Then
+                            If GenericMsgLoads(String.Format("Inventory for station {0} is missing or more than {1} hours old. Select Update Inventory to refresh the current inventory", mclsRCMBFunction.GetFromStationID().Trim, My.Settings.InventoryUpdateHours), "Update Inventory", 4) Then
                                 bReturn = False
                                 OpenNewForLoad("SelectStationPARENTDG", My.Forms.UpdateInventory, Me.ParentForm)
 

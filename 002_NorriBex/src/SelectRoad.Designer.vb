@@ -1,0 +1,158 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class SelectRoad
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle
+        Dim DataGridViewCellStyle4 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        DataGridViewCellStyle2 = New System.Windows.Forms.DataGridViewCellStyle
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SelectRoad))
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.dgvSelect = New System.Windows.Forms.DataGridView
+        Me.MenuItem = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.menuIndex = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.lblstation = New System.Windows.Forms.TextBox
+        Me.MenuButton1 = New NorriBex.MenuButton
+        Me.BackButton1 = New NorriBex.BackButton
+        Me.TimeButton1 = New NorriBex.TimeButton
+        Me.Panel1.SuspendLayout()
+        CType(Me.dgvSelect, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'Panel1
+        '
+        Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Panel1.Controls.Add(Me.dgvSelect)
+        resources.ApplyResources(Me.Panel1, "Panel1")
+        Me.Panel1.Name = "Panel1"
+        '
+        'dgvSelect
+        '
+        Me.dgvSelect.AllowUserToAddRows = False
+        Me.dgvSelect.AllowUserToDeleteRows = False
+        Me.dgvSelect.AllowUserToResizeColumns = False
+        Me.dgvSelect.AllowUserToResizeRows = False
+        DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.ControlDark
+        DataGridViewCellStyle3.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle3.SelectionBackColor = System.Drawing.SystemColors.ControlDark
+        DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.ControlText
+        Me.dgvSelect.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle3
+        Me.dgvSelect.BackgroundColor = System.Drawing.SystemColors.Control
+        Me.dgvSelect.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.dgvSelect.CellBorderStyle = System.Windows.Forms.DataGridViewCellBorderStyle.RaisedHorizontal
+        Me.dgvSelect.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvSelect.ColumnHeadersVisible = False
+        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.MenuItem, Me.menuIndex})
+        DataGridViewCellStyle4.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle4.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle4.Font = New System.Drawing.Font("Arial", 14.25!)
+        DataGridViewCellStyle4.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle4.SelectionBackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle4.SelectionForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle4.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.dgvSelect.DefaultCellStyle = DataGridViewCellStyle4
+        Me.dgvSelect.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
+        Me.dgvSelect.Font = My.MySettings.Default.gridlists
+        resources.ApplyResources(Me.dgvSelect, "dgvSelect")
+        Me.dgvSelect.MultiSelect = False
+        Me.dgvSelect.Name = "dgvSelect"
+        Me.dgvSelect.RowHeadersVisible = False
+        Me.dgvSelect.RowTemplate.Height = 38
+        '
+        'MenuItem
+        '
+        Me.MenuItem.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+        DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.ButtonFace
+        DataGridViewCellStyle2.ForeColor = System.Drawing.Color.Black
+        DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.ButtonFace
+        DataGridViewCellStyle2.SelectionForeColor = System.Drawing.Color.Black
+        DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.MenuItem.DefaultCellStyle = DataGridViewCellStyle2
+        resources.ApplyResources(Me.MenuItem, "MenuItem")
+        Me.MenuItem.Name = "MenuItem"
+        Me.MenuItem.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.MenuItem.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'menuIndex
+        '
+        resources.ApplyResources(Me.menuIndex, "menuIndex")
+        Me.menuIndex.Name = "menuIndex"
+        Me.menuIndex.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
+        '
+        'lblstation
+        '
+        Me.lblstation.BackColor = System.Drawing.SystemColors.Control
+        Me.lblstation.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.lblstation.Font = My.MySettings.Default.labelnormal
+        resources.ApplyResources(Me.lblstation, "lblstation")
+        Me.lblstation.Name = "lblstation"
+        Me.lblstation.ReadOnly = True
+        Me.lblstation.TabStop = False
+        '
+        'MenuButton1
+        '
+        resources.ApplyResources(Me.MenuButton1, "MenuButton1")
+        Me.MenuButton1.Name = "MenuButton1"
+        Me.MenuButton1.UseVisualStyleBackColor = True
+        '
+        'BackButton1
+        '
+        resources.ApplyResources(Me.BackButton1, "BackButton1")
+        Me.BackButton1.Name = "BackButton1"
+        Me.BackButton1.UseVisualStyleBackColor = True
+        '
+        'TimeButton1
+        '
+        resources.ApplyResources(Me.TimeButton1, "TimeButton1")
+        Me.TimeButton1.Name = "TimeButton1"
+        Me.TimeButton1.TabStop = False
+        Me.TimeButton1.UseVisualStyleBackColor = True
+        '
+        'SelectRoad
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.lblstation)
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.MenuButton1)
+        Me.Controls.Add(Me.BackButton1)
+        Me.Controls.Add(Me.TimeButton1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.MinimizeBox = False
+        Me.Name = "SelectRoad"
+        Me.Panel1.ResumeLayout(False)
+        CType(Me.dgvSelect, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents TimeButton1 As TimeButton
+    Friend WithEvents BackButton1 As BackButton
+    Friend WithEvents MenuButton1 As MenuButton
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents lblstation As System.Windows.Forms.TextBox
+    Friend WithEvents dgvSelect As System.Windows.Forms.DataGridView
+    Friend WithEvents MenuItem As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents menuIndex As DataGridViewTextBoxColumn
+End Class

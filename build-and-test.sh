@@ -1,0 +1,9 @@
+#!/bin/bash
+# Builds both programs, the stand-ins in stubs/ and the tests, then runs every test under Mono.
+# Forms need an X display: give one in DISPLAY (e.g. Xvfb :99) before running this.
+set -e
+cd "$(dirname "$0")"
+export MONO_IOMAP=all LANG=en_US.UTF-8
+dotnet build NorriBex.sln
+mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe \
+  tests/AutoUpdate.Tests/bin/Debug/AutoUpdate.Tests.dll tests/NorriBex.Tests/bin/Debug/NorriBex.Tests.dll -parallel none

@@ -1,0 +1,29 @@
+' Runs the tests one at a time: the program keeps its state in modules and settings.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Friend Module TestSupport
+
+    ''' <summary>Points the program at a fresh copy of the shipped schema and returns its connection string.</summary>
+    Friend Function FreshDatabase() As String
+        Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim db As String = Path.Combine(folder, "RalreRio.sdf")
+        File.Copy(Path.Combine(folder, "RalreRio.template.sdf"), db, True)
+        Dim loaded As String = NorriBex.My.MySettings.Default.DBConn
+        NorriBex.My.MySettings.Default("DBConn") = "data source = " & db
+        Return NorriBex.My.MySettings.Default.DBConn
+    End Function
+
+    ''' <summary>A fixed-width inventory record as the server sends it (MobileIO.UpdateInventory).</summary>
+    Friend Function InventoryRecord(init As String, nbr As Integer, track As String, seq As Integer, loadEmpty As String) As String
+        Return init.PadRight(4) & nbr.ToString.PadLeft(6) & track.PadRight(10) & seq.ToString.PadLeft(3) & loadEmpty.PadRight(2) &
+               "BOX" & "2621110" & "Paper Rolls".PadRight(15) & "".PadRight(6) & "BOSTON".PadRight(9) & "01 " & "".PadRight(12) &
+               " 60" & " 98000" & "".PadRight(135)
+    End Function
+
+    Friend Function Scalar(sql As String) As String
+        Dim value As String = String.Empty
+        Call New MobileIO(NorriBex.My.MySettings.Default.DBConn).ReturnSingleValue(sql, value)
+        Return value
+    End Function
+
+End Module
