@@ -39,8 +39,8 @@ Public Class CheckAllButtonDG
                 For lCol = dgv.Columns.Count - 1 To dgv.Columns.Count - 1
                     ' Rows marked "^" in that column are never ticked or cleared.
                     If Not (dgv.Item(lCol, lRow).Value = "^") Then
-                        Select Case UCase(Me.Text)
-                            Case Is = UCase("Clear Entity")
+                        Select Case Strings.Left(UCase(Me.Text), 5)
+                            Case Is = "CLEAR"
                                 dgv.Item(lCol, lRow).Value = ""
                                 ' Colours are restored from column 1 of the same row.
                                 dgv.Item(lCol, lRow).Style.SelectionBackColor = dgv.Item(1, lRow).Style.BackColor

@@ -112,7 +112,7 @@ Partial Class UCCarsTrainReseqDG
         Me.dgvSelect.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         resources.ApplyResources(Me.dgvSelect, "dgvSelect")
         Me.dgvSelect.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.Selected, Me.SeqID, Me.Seq, Me.EquipInit, Me.EquipNbr, Me.LoadEmpty, Me.CarType, Me.BlockTo, Me.Switchto, Me.STCC, Me.UNNANbr, Me.Confirmation})
+        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.SeqID, Me.Seq, Me.EquipInit, Me.EquipNbr, Me.LoadEmpty, Me.CarType, Me.BlockTo, Me.Switchto, Me.STCC, Me.UNNANbr, Me.Confirmation, Me.Selected})
         DataGridViewCellStyle10.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle10.BackColor = System.Drawing.SystemColors.Control
         DataGridViewCellStyle10.Font = New System.Drawing.Font("Arial", 14.25!)
@@ -170,7 +170,6 @@ Partial Class UCCarsTrainReseqDG
         DataGridViewCellStyle4.SelectionForeColor = System.Drawing.Color.Black
         DataGridViewCellStyle4.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.Selected.DefaultCellStyle = DataGridViewCellStyle4
-        Me.Selected.Frozen = True
         resources.ApplyResources(Me.Selected, "Selected")
         Me.Selected.Name = "Selected"
         Me.Selected.ReadOnly = True

@@ -114,7 +114,7 @@ Partial Class UCCarsforTraceDG
         Me.dgvSelect.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle19
         resources.ApplyResources(Me.dgvSelect, "dgvSelect")
         Me.dgvSelect.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.Selected, Me.SeqID, Me.Seq, Me.EquipInit, Me.EquipNbr, Me.LoadEmpty, Me.CarType, Me.BlockTo, Me.Switchto, Me.STCC, Me.UNNANbr, Me.Confirmation})
+        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.SeqID, Me.Seq, Me.EquipInit, Me.EquipNbr, Me.LoadEmpty, Me.CarType, Me.BlockTo, Me.Switchto, Me.STCC, Me.UNNANbr, Me.Confirmation, Me.Selected})
         DataGridViewCellStyle31.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle31.BackColor = System.Drawing.SystemColors.Control
         DataGridViewCellStyle31.Font = New System.Drawing.Font("Arial", 14.25!)
@@ -184,7 +184,6 @@ Partial Class UCCarsforTraceDG
         DataGridViewCellStyle21.SelectionForeColor = System.Drawing.Color.Black
         DataGridViewCellStyle21.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.Selected.DefaultCellStyle = DataGridViewCellStyle21
-        Me.Selected.Frozen = True
         resources.ApplyResources(Me.Selected, "Selected")
         Me.Selected.Name = "Selected"
         Me.Selected.ReadOnly = True

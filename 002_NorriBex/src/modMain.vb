@@ -170,7 +170,7 @@ Module modMain
         clsmobileio.ReturnSingleValue(str, sRoad)
 
         If sRoad IsNot Nothing AndAlso sRoad.Trim.Length > 0 Then
-            ProcessData(String.Format("<?xml version='1.0' encoding='utf-8'?><msg cid='0' mid='0' sid='0'><listroads><road name='{0}'></road></listroads></msg>", sRoad))
+            ProcessData(String.Format("<?xml version='1.0' encoding='utf-8'?><msg cid='0' mid='0' sid='0'><listroads><road name='{0}'>{1}</road></listroads></msg>", sRoad, EncodeForXml(My.Settings.roadname)))
         Else
             bInitialLogin = False
             ShowMessageonLogin("Incorrect User Name/Password. Please try again.")

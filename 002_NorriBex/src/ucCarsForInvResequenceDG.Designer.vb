@@ -120,7 +120,7 @@ Partial Class ucCarsForInvResequenceDG
         Me.dgvSelect.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle4
         resources.ApplyResources(Me.dgvSelect, "dgvSelect")
         Me.dgvSelect.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.selected, Me.inventoryID, Me.tracksequence, Me.equipinit, Me.equipnbr, Me.loadempty, Me.cartype, Me.BlockTo, Me.SwitchTo, Me.switchinstructions, Me.stccdesc, Me.UNNANbr, Me.badorderind, Me.specialinstructions, Me.ai, Me.track, Me.spot, Me.lastmove, Me.icroad, Me.icdatetime, Me.confirmation})
+        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.inventoryID, Me.tracksequence, Me.equipinit, Me.equipnbr, Me.loadempty, Me.cartype, Me.BlockTo, Me.SwitchTo, Me.switchinstructions, Me.stccdesc, Me.UNNANbr, Me.badorderind, Me.specialinstructions, Me.ai, Me.track, Me.spot, Me.lastmove, Me.icroad, Me.icdatetime, Me.confirmation, Me.selected})
         DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle5.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle5.Font = New System.Drawing.Font("Arial", 14.25!)
@@ -188,7 +188,6 @@ Partial Class ucCarsForInvResequenceDG
         DataGridViewCellStyle9.SelectionForeColor = System.Drawing.Color.Black
         DataGridViewCellStyle9.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.selected.DefaultCellStyle = DataGridViewCellStyle9
-        Me.selected.Frozen = True
         resources.ApplyResources(Me.selected, "selected")
         Me.selected.Name = "selected"
         Me.selected.ReadOnly = True

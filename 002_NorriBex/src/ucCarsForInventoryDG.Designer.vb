@@ -122,7 +122,7 @@ Partial Class ucCarsForInventoryDG
         Me.dgvSelect.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle7
         resources.ApplyResources(Me.dgvSelect, "dgvSelect")
         Me.dgvSelect.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.selected, Me.inventoryID, Me.tracksequence, Me.equipinit, Me.equipnbr, Me.loadempty, Me.cartype, Me.BlockTo, Me.SwitchTo, Me.switchinstructions, Me.stccdesc, Me.UNNANbr, Me.badorderind, Me.specialinstructions, Me.ai, Me.track, Me.spot, Me.lastmove, Me.icroad, Me.icdatetime, Me.confirmation})
+        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.inventoryID, Me.tracksequence, Me.equipinit, Me.equipnbr, Me.loadempty, Me.cartype, Me.BlockTo, Me.SwitchTo, Me.switchinstructions, Me.stccdesc, Me.UNNANbr, Me.badorderind, Me.specialinstructions, Me.ai, Me.track, Me.spot, Me.lastmove, Me.icroad, Me.icdatetime, Me.confirmation, Me.selected})
         DataGridViewCellStyle18.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle18.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle18.Font = New System.Drawing.Font("Arial", 14.25!)
@@ -271,7 +271,6 @@ Partial Class ucCarsForInventoryDG
         DataGridViewCellStyle17.SelectionForeColor = System.Drawing.Color.Black
         DataGridViewCellStyle17.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.selected.DefaultCellStyle = DataGridViewCellStyle17
-        Me.selected.Frozen = True
         resources.ApplyResources(Me.selected, "selected")
         Me.selected.Name = "selected"
         Me.selected.ReadOnly = True

@@ -112,7 +112,7 @@ Partial Class ucCarsForInventoryHALFDG
         Me.dgvSelect.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle5
         resources.ApplyResources(Me.dgvSelect, "dgvSelect")
         Me.dgvSelect.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.selected, Me.inventoryID, Me.tracksequence, Me.equipinit, Me.equipnbr, Me.loadempty, Me.cartype, Me.blockto, Me.SwitchTo, Me.switchinstructions, Me.stccdesc, Me.unnanbr, Me.badorderind, Me.specialinstructions, Me.ai, Me.track, Me.spot, Me.lastmove, Me.icroad, Me.icdatetime, Me.confirmation})
+        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.inventoryID, Me.tracksequence, Me.equipinit, Me.equipnbr, Me.loadempty, Me.cartype, Me.blockto, Me.SwitchTo, Me.switchinstructions, Me.stccdesc, Me.unnanbr, Me.badorderind, Me.specialinstructions, Me.ai, Me.track, Me.spot, Me.lastmove, Me.icroad, Me.icdatetime, Me.confirmation, Me.selected})
         DataGridViewCellStyle11.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle11.BackColor = System.Drawing.SystemColors.Control
         DataGridViewCellStyle11.Font = New System.Drawing.Font("Arial", 14.25!)
@@ -252,7 +252,6 @@ Partial Class ucCarsForInventoryHALFDG
         DataGridViewCellStyle1.SelectionForeColor = System.Drawing.Color.Black
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.selected.DefaultCellStyle = DataGridViewCellStyle1
-        Me.selected.Frozen = True
         resources.ApplyResources(Me.selected, "selected")
         Me.selected.Name = "selected"
         Me.selected.ReadOnly = True

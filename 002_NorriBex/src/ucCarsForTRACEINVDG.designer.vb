@@ -104,7 +104,7 @@ Partial Class ucCarsForTRACEINVDG
         Me.dgvSelect.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle7
         resources.ApplyResources(Me.dgvSelect, "dgvSelect")
         Me.dgvSelect.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.selected, Me.inventoryID, Me.tracksequence, Me.equipinit, Me.equipnbr, Me.loadempty, Me.cartype, Me.blockto, Me.SwitchTo, Me.stccdesc, Me.blocktoaddr, Me.confirmation})
+        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.inventoryID, Me.tracksequence, Me.equipinit, Me.equipnbr, Me.loadempty, Me.cartype, Me.blockto, Me.SwitchTo, Me.stccdesc, Me.blocktoaddr, Me.confirmation, Me.selected})
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Control
         DataGridViewCellStyle2.Font = New System.Drawing.Font("Arial", 14.25!)
@@ -172,7 +172,6 @@ Partial Class ucCarsForTRACEINVDG
         DataGridViewCellStyle9.SelectionForeColor = System.Drawing.Color.Black
         DataGridViewCellStyle9.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.selected.DefaultCellStyle = DataGridViewCellStyle9
-        Me.selected.Frozen = True
         resources.ApplyResources(Me.selected, "selected")
         Me.selected.Name = "selected"
         Me.selected.ReadOnly = True

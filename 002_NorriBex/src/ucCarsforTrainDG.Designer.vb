@@ -93,7 +93,7 @@ Partial Class UCCarsforTrainDG
         Me.dgvSelect.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         resources.ApplyResources(Me.dgvSelect, "dgvSelect")
         Me.dgvSelect.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.Selected, Me.SeqID, Me.Seq, Me.EquipInit, Me.EquipNbr, Me.LoadEmpty, Me.CarType, Me.BlockTo, Me.SwitchTo, Me.STCC, Me.UNNANbr, Me.Confirmation})
+        Me.dgvSelect.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.checkbox, Me.SeqID, Me.Seq, Me.EquipInit, Me.EquipNbr, Me.LoadEmpty, Me.CarType, Me.BlockTo, Me.SwitchTo, Me.STCC, Me.UNNANbr, Me.Confirmation, Me.Selected})
         DataGridViewCellStyle19 = New System.Windows.Forms.DataGridViewCellStyle()
         DataGridViewCellStyle19.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle19.BackColor = System.Drawing.SystemColors.Control
@@ -155,7 +155,6 @@ Partial Class UCCarsforTrainDG
         DataGridViewCellStyle7.SelectionForeColor = System.Drawing.Color.Black
         DataGridViewCellStyle7.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.Selected.DefaultCellStyle = DataGridViewCellStyle7
-        Me.Selected.Frozen = True
         resources.ApplyResources(Me.Selected, "Selected")
         Me.Selected.Name = "Selected"
         Me.Selected.ReadOnly = True
