@@ -38,20 +38,20 @@ Public Class frmGenericMsgBox
 
     Private Sub btnYes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnYes.Click
         miGenericMsgBoxReturn = 1
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         miGenericMsgBoxReturn = 0
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub btnNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNo.Click
         miGenericMsgBoxReturn = 2
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
     ''' <summary>
@@ -66,14 +66,14 @@ Public Class frmGenericMsgBox
 
     Private Sub btnLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoad.Click
         miGenericMsgBoxReturn = 1
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         miGenericMsgBoxReturn = 2
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
 End Class

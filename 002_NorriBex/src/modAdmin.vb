@@ -578,7 +578,8 @@ Module modAdmin
             System.Windows.Forms.Cursor.Current = Cursors.Default
             oShowForm.Show()
             oShowForm.Activate()
-            Application.DoEvents()
+            ' No DoEvents here: under Mono it would take the quit message that ends the disposed
+            ' form's ShowDialog, and that dialog would never return.
         End If
         Exit Sub
         ''---
@@ -607,6 +608,9 @@ Module modAdmin
             ' ShowDialog blocks until the new form closes. Passing the parent makes it the owner,
             ' so the dialog stays above it.
             oNewform.ShowDialog(oFormParent)
+            ' A dialog disposed before it closes (ShowCloseForm, ClosetoParentMenu) leaves its
+            ' parent disabled under Mono, so the parent is enabled again here.
+            oFormParent.Enabled = True
         Else
             oNewform.ShowDialog()
         End If

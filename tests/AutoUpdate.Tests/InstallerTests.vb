@@ -18,8 +18,11 @@ Public Class InstallerTests
         File.Copy(exe, Path.Combine(installed, "AutoUpdate.exe"))
         File.WriteAllText(Path.Combine(installed, "AutoUpdate.exe.config"), File.ReadAllText(exe & ".config").Replace("NorriBex.exe", Path.GetFileName(app)).Replace("http://127.0.0.1:8000/", New Uri(location).AbsoluteUri))
 
-        ' installutil reads an argument starting with "/" as an option, so it is given the exe from its folder.
-        Using installUtil As Process = Process.Start(New ProcessStartInfo("mono", "/usr/lib/mono/4.5/installutil.exe AutoUpdate.exe") With {.WorkingDirectory = installed})
+        ' installutil reads an argument starting with "/" as an option, so it is given the exe from its folder;
+        ' MONO_IOMAP lets the hook's backslash path to AutoUpdate.exe (and so its config) be found.
+        Dim host As New ProcessStartInfo("mono", "/usr/lib/mono/4.5/installutil.exe AutoUpdate.exe") With {.WorkingDirectory = installed, .UseShellExecute = False}
+        host.EnvironmentVariables("MONO_IOMAP") = "all"
+        Using installUtil As Process = Process.Start(host)
             Assert.True(installUtil.WaitForExit(60000))
             Assert.Equal(0, installUtil.ExitCode)
         End Using
