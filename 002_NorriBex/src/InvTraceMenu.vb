@@ -50,6 +50,9 @@ Public Class InvTraceMenu
     Public Sub OnRowClick(ByVal iRow As Integer)
         If iRow < 0 Then Exit Sub
         TraceArrayReset()
+        ' The car screen marks the traced cars again from the ID array (FindTraced), so its
+        ' ordered list starts empty.
+        EndUseOrderedListArrayINV()
         Select Case dgvSelect(0, iRow).Value.ToString.Trim
             Case "Move"
                 SetTaskMenuVars("CARS", My.Settings.AppName + " Move Cars", "MOVEINV", "Move")

@@ -52,7 +52,7 @@ Public Class SelectMoveTrackInventoryDG
         ' screen below.
         My.Settings.NextChildWindow = Me
         Dim aString As String = modAdmin.mclsRCMBFunction.GetInternalEventType()
-        newfrm.ShowDialog(Me)
+        ShowNext(newfrm, Me)
         Me.Show()
         Me.Activate()
         newfrm = Nothing

@@ -47,7 +47,7 @@ Public Class SelectTraceInv
             lstrSql = "Select inventory.stationid as stationid, stations.stationname, inventory.trackid as trackid, "
             lstrSql = lstrSql & " tracks.trackname, inventory.InventoryID from "
             lstrSql = lstrSql & " inventory left join stations on inventory.stationid = stations.stationid "
-            lstrSql = lstrSql & " left join tracks on inventory.trackid = tracks.trackid"
+            lstrSql = lstrSql & " left join tracks on inventory.stationid = tracks.stationid and inventory.trackid = tracks.trackid"
             ' Doubling each single quote keeps the initial inside the SQL string literal, and the
             ' number goes in as the text of an Integer.
             lstrSql = lstrSql & " where  inventory.equipinit = '" & lstrCarInit.Replace("'", "''") & "' and "

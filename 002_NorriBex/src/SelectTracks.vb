@@ -63,7 +63,7 @@ Public Class SelectTracks
         If My.Settings.NextChildWindow IsNot Nothing Then
             CountChildWindow = New Form
             CountChildWindow = My.Settings.NextChildWindow
-            ShowNext(CountChildWindow, ParentForm)
+            ShowNext(CountChildWindow, Me)
             CountChildWindow = Nothing
         End If
 

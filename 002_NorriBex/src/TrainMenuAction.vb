@@ -4,6 +4,7 @@
 ''' </summary>
 Public Class TrainMenuAction
     Private _myOrigin As String
+    Private _myStatus As String
     Private ReadOnly Property MyOrigin() As String
         Get
             Return _myOrigin
@@ -44,6 +45,7 @@ Public Class TrainMenuAction
                     mclsRCMBFunction.SetTrainID(dstData.Tables(0).Rows(0).Item(0))
                     My.Settings.TrainID = dstData.Tables(0).Rows(0).Item(0)
                     _myOrigin = dstData.Tables(0).Rows(0).Item(4)
+                    _myStatus = dstData.Tables(0).Rows(0).Item(3).ToString.ToUpper.Trim
                     LoadButtons(dstData)
                 End If
             End If
@@ -135,9 +137,22 @@ Public Class TrainMenuAction
                     Case "SET OUT"
                         mclsRCMBFunction.SetToStationID(_myOrigin)
                         mclsRCMBFunction.SetToStationName(dstData.Tables(0).Rows(0).Item(0))
-                    Case "BAD ORDER TRAIN", "VIEW CARS IN TRAIN", "RESEQUENCE TRAIN"
+                    Case "VIEW CARS IN TRAIN", "RESEQUENCE TRAIN"
                         mclsRCMBFunction.SetOriginStationID(_myOrigin)
                         mclsRCMBFunction.SetOriginStationName(dstData.Tables(0).Rows(0).Item(0))
+                    Case "BAD ORDER TRAIN"
+                        mclsRCMBFunction.SetOriginStationID(_myOrigin)
+                        mclsRCMBFunction.SetOriginStationName(dstData.Tables(0).Rows(0).Item(0))
+                        ' As on the train menu, the train status is kept, and the location becomes
+                        ' the To station of an arrived train, else the From station.
+                        mclsRCMBFunction.SetTrainStatus(_myStatus)
+                        If _myStatus = "A" Then
+                            mclsRCMBFunction.SetToStationID(_myOrigin)
+                            mclsRCMBFunction.SetToStationName(dstData.Tables(0).Rows(0).Item(0))
+                        Else
+                            mclsRCMBFunction.SetFromStationID(_myOrigin)
+                            mclsRCMBFunction.SetFromStationName(dstData.Tables(0).Rows(0).Item(0))
+                        End If
                 End Select
             End If
 
@@ -163,8 +178,6 @@ Public Class TrainMenuAction
             .SetToTrackName("")
             .SetFromStationID("")
             .SetFromStationName("")
-            .SetFromTrackID("")
-            .SetFromTrackName("")
 
             .SetOriginStationID("")
             .SetOriginStationName("")
@@ -187,7 +200,7 @@ Public Class TrainMenuAction
                     mclsRCMBFunction.SetInternalEventDescription(dgvSelect.Item(0, intRowNo).Value.ToString.Trim)
                     ' The event type must be set before GetStationNameByOrigin, which reads it.
                     ' The reset must come before it too, or the station values just set would be
-                    ' cleared.
+                    ' cleared. It keeps the From track, where a track trace found the car.
                     ResetRCMBValues()
                     GetStationNameByOrigin()
                     Dim frm As New PlaceCarsTrainDG

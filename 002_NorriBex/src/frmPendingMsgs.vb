@@ -25,7 +25,8 @@ Public Class frmPendingMsgs
     End Sub
 
     ''' <summary>
-    ''' Runs on its own thread, polling until no message is pending, then closes the dialog with OK.
+    ''' Runs on its own thread, polling until no message is pending, then closes the dialog with OK;
+    ''' it stops without closing once the dialog has been closed by a button.
     ''' </summary>
     Private Sub CheckforPendingMessages()
         Dim ilastCount As Integer = 0
@@ -40,9 +41,9 @@ Public Class frmPendingMsgs
                 ' after another five seconds.
                 System.Threading.Thread.Sleep(5000)
             End If
-        Loop While ilastCount <> 0
+        Loop While ilastCount <> 0 AndAlso Not Me.IsDisposed
 
-        CloseMe(Windows.Forms.DialogResult.OK)
+        If Not Me.IsDisposed Then CloseMe(Windows.Forms.DialogResult.OK)
 
     End Sub
 

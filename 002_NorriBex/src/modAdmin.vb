@@ -578,8 +578,7 @@ Module modAdmin
             System.Windows.Forms.Cursor.Current = Cursors.Default
             oShowForm.Show()
             oShowForm.Activate()
-            ' No DoEvents here: under Mono it would take the quit message that ends the disposed
-            ' form's ShowDialog, and that dialog would never return.
+            Application.DoEvents()
         End If
         Exit Sub
         ''---
@@ -605,12 +604,17 @@ Module modAdmin
         On Error Resume Next
 
         If Not oFormParent Is Nothing Then
-            ' ShowDialog blocks until the new form closes. Passing the parent makes it the owner,
-            ' so the dialog stays above it.
-            oNewform.ShowDialog(oFormParent)
-            ' A dialog disposed before it closes (ShowCloseForm, ClosetoParentMenu) leaves its
-            ' parent disabled under Mono, so the parent is enabled again here.
-            oFormParent.Enabled = True
+            ' Blocks until the new form is closed, hidden or disposed. Passing the parent makes it
+            ' the owner, so the form stays above it. Not ShowDialog: under Mono a dialog disposed
+            ' by another form's code (ClosetoParentMenu, ShowCloseForm) never returns from it.
+            ' The parent is then repainted, since under Mono it may otherwise stop painting its
+            ' own background.
+            oNewform.Show(oFormParent)
+            Do While Not oNewform.IsDisposed AndAlso oNewform.Visible
+                Application.DoEvents()
+                System.Threading.Thread.Sleep(10)
+            Loop
+            oFormParent.Refresh()
         Else
             oNewform.ShowDialog()
         End If
@@ -1118,12 +1122,8 @@ Module modAdmin
         cTxtControl.Text = "0"
         Dim i, iRowNbr, j As Int32
         Dim sCarID As String
-        Dim oTraceID As Object = mclsRCMBFunction.GetTraceInvID.ToString.Trim.ToUpper
         If Not IsNothing(mclsRCMBFunction.GetDataIDArray) Then
             For i = 0 To mclsRCMBFunction.GetDataIDArray.Count - 1
-                If oTraceID = cControl.Item(1, i).Value.ToString.Trim.ToUpper Then
-                    iRowNbr = i
-                End If
                 sCarID = mclsRCMBFunction.GetDataIDArray(i).ToString.Trim.ToUpper
                 For j = 0 To cControl.RowCount - 1
                     If sCarID = cControl.Item(1, j).Value.ToString.Trim.ToUpper Then

@@ -57,6 +57,8 @@ Public Class ucCarsForTRACEINVDG
 
         Try
             Cursor.Current = Cursors.WaitCursor
+            ' Only the designer's columns are shown, so the selection marker stays the last column.
+            dgvSelect.AutoGenerateColumns = False
             dgvSelect.DataSource = mIO.GetTargetedCarListINV(mclsRCMBFunction.GetFromStationID.ToString.Trim, mclsRCMBFunction.GetFromTrackID.ToString.Trim, eventtype).Tables(0)
             If ucCheckImage Then
                 ' Count - 1 is the confirmation column only while it stays last in the designer's
@@ -174,6 +176,73 @@ Public Class ucCarsForTRACEINVDG
 
         ShowHideGridBtns_FormLevel(Me)
 
+    End Sub
+
+    ''' <summary>
+    ''' As on the train trace grid (UCCarsforTraceDG): a tap ticks or unticks a car, and in range mode
+    ''' also marks an end of the range, which is applied once both ends are tapped.
+    ''' </summary>
+    Private Sub dgvSelect_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSelect.CellClick
+        If e.RowIndex <> -1 Then
+            If mbSelRange Then
+                If mbSel1 = False Then
+                    mbSel1 = True
+                    miSelRange1 = e.RowIndex
+                ElseIf mbSel2 = False Then
+                    mbSel2 = True
+                    miSelRange2 = e.RowIndex
+                End If
+            End If
+            SetSelectionStyle(e.RowIndex, dgvSelect, ParentHoldingTextBox, True)
+        End If
+        If mbSel2 Then CheckRangeButtonDG1_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub CheckRangeButtonDG1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckRangeButtonDG1.Click
+        Dim iCtr, iStart, idx, j As Integer
+        Dim iCount As Integer = 0
+        Dim sTagvalue As Integer = 0
+        Dim cidx As Integer = dgvSelect.Columns.Count - 1
+
+        ' Any failing step is skipped and the loop carries on to the next row.
+        On Error Resume Next
+        If mbSel2 = False Then Exit Sub
+        Cursor.Current = Cursors.WaitCursor
+
+        ' The ends are swapped when tapped bottom first, so the loop runs from the lower row.
+        iStart = miSelRange2
+        If iStart < miSelRange1 Then
+            miSelRange2 = miSelRange1
+            miSelRange1 = iStart
+        End If
+
+        For iCtr = miSelRange1 To miSelRange2
+            dgvSelect.Item(cidx, iCtr).Value = Chr(187)
+            dgvSelect.Item(cidx, iCtr).Style.BackColor = Color.Blue
+            dgvSelect.Item(cidx, iCtr).Style.ForeColor = Color.White
+            dgvSelect.Item(cidx, iCtr).Style.SelectionBackColor = Color.Blue
+            dgvSelect.Item(cidx, iCtr).Style.SelectionForeColor = Color.White
+            dgvSelect.Item(0, iCtr).Value = My.Resources.CheckSmall
+
+            ' A car picked again has its earlier entry blanked before it is added at the end.
+            For idx = 0 To maOrderedArray.GetLength(0) - 1
+                If maOrderedArray(idx).sDescription = dgvSelect.Item(cidx - 1, iCtr).Value.ToString Then
+                    Array.Clear(maOrderedArray, idx, 1)
+                End If
+            Next
+            If Not IsNothing(maOrderedArray) Then iCount = maOrderedArray.GetLength(0)
+            ReDim Preserve maOrderedArray(iCount)
+            maOrderedArray(iCount).iRecordID = CInt(dgvSelect.Item(1, iCtr).Value.ToString)
+            maOrderedArray(iCount).sDescription = dgvSelect.Item(cidx - 1, iCtr).Value.ToString
+        Next
+
+        For j = 0 To dgvSelect.RowCount - 1
+            If dgvSelect.Item(cidx, j).Value = Chr(187) Then sTagvalue += 1
+        Next
+
+        ResetRange(False)
+        ParentHoldingTextBox.Text = sTagvalue
+        Cursor.Current = Cursors.Default
     End Sub
 
 End Class

@@ -132,7 +132,8 @@ Namespace My
             End Set
         End Property
 
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.Configuration.UserScopedSettingAttribute()> _
+        ' Saved as text: Mono's settings writer cannot write a Form as XML, and every later Save would fail.
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.SettingsSerializeAsAttribute(Global.System.Configuration.SettingsSerializeAs.String)> _
         Public Property NextChildWindow() As Global.System.Windows.Forms.Form
             Get
                 Return CType(Me("NextChildWindow"), Global.System.Windows.Forms.Form)
