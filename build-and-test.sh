@@ -5,5 +5,10 @@ set -e
 cd "$(dirname "$0")"
 export MONO_IOMAP=all LANG=en_US.UTF-8
 dotnet build NorriBex.sln
-mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe \
-  tests/AutoUpdate.Tests/bin/Debug/AutoUpdate.Tests.dll tests/NorriBex.Tests/bin/Debug/NorriBex.Tests.dll -parallel none
+XUNIT="mono $HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+PROGRAM="-class NorriBex.Tests.SessionTests -class NorriBex.Tests.UtilitiesTests"
+# The tests that run NorriBex from its Sub Main, on a UI thread of its own, get a process of their
+# own: libgdiplus breaks when two threads draw at once.
+$XUNIT tests/NorriBex.Tests/bin/Debug/NorriBex.Tests.dll -parallel none $PROGRAM
+$XUNIT tests/AutoUpdate.Tests/bin/Debug/AutoUpdate.Tests.dll tests/NorriBex.Tests/bin/Debug/NorriBex.Tests.dll \
+  -parallel none ${PROGRAM//-class/-noclass}
