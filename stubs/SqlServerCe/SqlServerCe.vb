@@ -2,7 +2,6 @@
 ' Only the members that NorriBex calls. Every call hands the work on to SQLite through
 ' Mono.Data.Sqlite, on the database file named by the connection string. The T-SQL forms
 ' that the program's SQL uses and SQLite lacks are translated by TSql below.
-Imports System.Text
 Imports System.Text.RegularExpressions
 
 Namespace System.Data.SqlServerCe
@@ -502,24 +501,10 @@ Namespace System.Data.SqlServerCe
                     Dim nxt As String = Neighbour(tokens, i, 1).ToLowerInvariant
                     If nxt = "," OrElse nxt = "from" Then tokens(i) &= " as " & tokens(i).Substring(tokens(i).IndexOf("."c) + 1)
                 End If
+                If t = "+" AndAlso Not (IsNumber(Neighbour(tokens, i, -1)) OrElse IsNumber(Neighbour(tokens, i, 1))) Then tokens(i) = "||"
+                If t = "@@identity" Then tokens(i) = "last_insert_rowid()"
             Next
-            For i As Integer = 0 To tokens.Count - 1
-                If tokens(i) = "+" Then
-                    Dim prev As String = Neighbour(tokens, i, -1)
-                    Dim nxt As String = Neighbour(tokens, i, 1)
-                    If Not (IsNumber(prev) OrElse IsNumber(nxt)) Then tokens(i) = "||"
-                End If
-            Next
-            Dim sb As New StringBuilder
-            For Each t As String In tokens
-                If t.StartsWith("'") Then
-                    sb.Append(t)
-                Else
-                    t = Regex.Replace(t, "@@identity", "last_insert_rowid()", RegexOptions.IgnoreCase)
-                    sb.Append(t)
-                End If
-            Next
-            Dim result As String = sb.ToString
+            Dim result As String = String.Concat(tokens)
             result = Regex.Replace(result, "\bconvert\s*\(\s*nvarchar\s*\(\s*(\d+)\s*\)\s*,", "nvconvert($1,", RegexOptions.IgnoreCase)
             result = Regex.Replace(result, "\bconvert\s*\(\s*nvarchar\s*,", "nvconvert(4000,", RegexOptions.IgnoreCase)
             result = Regex.Replace(result, "\bdateadd\s*\(\s*(\w+)\s*,", "dateadd('$1',", RegexOptions.IgnoreCase)
