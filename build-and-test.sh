@@ -10,5 +10,7 @@ PROGRAM="-class NorriBex.Tests.SessionTests -class NorriBex.Tests.UtilitiesTests
 # The tests that run NorriBex from its Sub Main, on a UI thread of its own, get a process of their
 # own: libgdiplus breaks when two threads draw at once.
 $XUNIT tests/NorriBex.Tests/bin/Debug/NorriBex.Tests.dll -parallel none $PROGRAM
+# Exit ends the program, so its test runs alone.
+$XUNIT tests/NorriBex.Tests/bin/Debug/NorriBex.Tests.dll -parallel none -class NorriBex.Tests.ExitTests
 $XUNIT tests/AutoUpdate.Tests/bin/Debug/AutoUpdate.Tests.dll tests/NorriBex.Tests/bin/Debug/NorriBex.Tests.dll \
-  -parallel none ${PROGRAM//-class/-noclass}
+  -parallel none ${PROGRAM//-class/-noclass} -noclass NorriBex.Tests.ExitTests

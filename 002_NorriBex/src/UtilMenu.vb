@@ -26,8 +26,8 @@ Public Class UtilMenu
 
 #Region "Form Events"
 
-  Private Sub UtilMenu_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-    ' Undo the message window registration made in Load.
+  Private Sub UtilMenu_FormClosing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosing, Me.Disposed
+    ' Undo the message window registration made in Load, also when the form is disposed without closing.
     SetMessageWindow(Nothing)
   End Sub
 

@@ -17,7 +17,7 @@ Public Class frmPendingMsgs
 
         Else
             ' With nothing pending, the dialog returns OK and no polling thread is started.
-            CloseMe(Windows.Forms.DialogResult.OK)
+            Me.DialogResult = Windows.Forms.DialogResult.OK
 
         End If
 

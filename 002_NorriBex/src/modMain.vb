@@ -308,14 +308,13 @@ Module modMain
 
         If frmWindow IsNot Nothing Then
 
-            If Not frmWindow.Visible Then
-                frmWindow.Visible = True
-            End If
-
             If frmWindow.InvokeRequired Then
                 Dim d As New UpdateUtil(AddressOf UpdateControlsonUtilMenu)
                 frmWindow.Invoke(d, New Object() {bLock})
             Else
+                If Not frmWindow.Visible Then
+                    frmWindow.Visible = True
+                End If
 
                 'This is specific to UtilMenu only
                 lbl = frmWindow.Controls("lblInfo")
@@ -372,7 +371,7 @@ Module modMain
             System.Threading.Thread.Sleep(500)
             StartQueueThread()
             Dim d As New DisplayMainMenu(AddressOf MainMenu)
-            d.BeginInvoke(Nothing, Nothing)
+            frmLogin.BeginInvoke(d)
 
             Try
                 Dim str As String = "Delete From lastuser"
@@ -452,7 +451,7 @@ Module modMain
                             oCurFrm.MenuButton1.Visible = Not bInitialLogin
                             frmCur = frmWindow
 
-                            ShowNext(oCurFrm)
+                            frmLogin.Invoke(New MethodInvoker(Sub() ShowNext(oCurFrm)))
                             frmWindow = frmCur
                             bCancel = oCurFrm.bCancel
                     End Select
@@ -461,7 +460,7 @@ Module modMain
                         bInitialLogin = True
                         mbReconnect = True
                         ConnectToServer()
-                        ShowMessageonLogin(String.Empty)
+                        StartApplication()
                     Else
                         If My.Settings.road = sRoad Then
                             bBadOrderCodes = True
@@ -967,7 +966,7 @@ Module modMain
             If Not htServerAddress.ContainsValue(0) Then
                 If bInitialLogin Then
                     ShowMessageonLogin("Unable to connect to the server.")
-                    GenericMsgOK(String.Format("Connection is currently unavailable. You can continue to work with the most recent data.{1}{1}{0} will automatically attempt to re-connect.", My.Settings.AppName, vbCrLf), String.Format("{0} Login", My.Settings.AppName))
+                    frmLogin.Invoke(New MethodInvoker(Sub() GenericMsgOK(String.Format("Connection is currently unavailable. You can continue to work with the most recent data.{1}{1}{0} will automatically attempt to re-connect.", My.Settings.AppName, vbCrLf), String.Format("{0} Login", My.Settings.AppName))))
                 End If
                 ShowConnectionStatusonLogin("Disconnected")
                 SetConnectionStatus("Disconnected")
@@ -1023,7 +1022,7 @@ Module modMain
                         psData = String.Format("This device, {0}, is not registered/activated with CALROREX", DeviceId)
                     End If
                     ShowMessageonLogin("Please contact CALROREX Support to activate this device.")
-                    MessageBox.Show(String.Format("{0}. Please contact CALROREX Support.", psData), My.Settings.AppName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    frmLogin.Invoke(New MethodInvoker(Sub() MessageBox.Show(String.Format("{0}. Please contact CALROREX Support.", psData), My.Settings.AppName, MessageBoxButtons.OK, MessageBoxIcon.Error)))
                 Case "unknown error occurred while processing message"
                     ShowMessageonLogin("An unknown error has occured while retireving data from the server. Please re-login into mCrew.")
                     DisconnectFromServer()

@@ -37,7 +37,7 @@ Public Class ProgramFixture
     Public Sub Dispose() Implements IDisposable.Dispose
         ' Closes the program's screens and stops its queue and reconnect threads, so the test
         ' process can end; the Login screen stays for any later test that reports to it.
-        BackToLogin()
+        If LoginScreen() IsNot Nothing Then BackToLogin()
         DisconnectFromServer()
         If standIn IsNot Nothing Then standIn.Kill()
     End Sub

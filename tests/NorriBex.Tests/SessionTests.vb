@@ -13,6 +13,8 @@ Public Class SessionTests
         Dim menu As MainMenu = LogIn("crew1", "crew1pw")
 
         Assert.Equal("Road : NRX - Northern Rail Express   User ID : crew1", Read(menu, Function() menu.lbltop.Text))
+        ' The menu runs on the thread that runs Sub Main's Application.Run, as Login does.
+        Assert.Same(Read(LoginScreen(), Function() Threading.Thread.CurrentThread), Read(menu, Function() Threading.Thread.CurrentThread))
         Assert.True(WaitFor(Function() Scalar(Unacknowledged) = "0"))
         Assert.Equal({"4", "11", "4", "4", "12", "4"}, {Scalar("select count(*) from Stations"), Scalar("select count(*) from Tracks"),
                      Scalar("select count(*) from BadOrderCodes"), Scalar("select count(*) from ChargeCodes"),
@@ -77,6 +79,7 @@ Public Class SessionTests
         Assert.Equal({"NRX - Northern Rail Express", "SLR - Southern Lakes Railway"},
                      Read(choose, Function() New String() {CStr(choose.dgvSelect.Item(0, 0).Value), CStr(choose.dgvSelect.Item(0, 1).Value)}))
         Assert.False(Read(choose, Function() choose.MenuButton1.Visible))
+        Assert.Same(Read(LoginScreen(), Function() Threading.Thread.CurrentThread), Read(choose, Function() Threading.Thread.CurrentThread))
 
         ' Back: the connection is dropped and made again, and Login is usable.
         Dim before As RCMBComm = Comm
@@ -142,6 +145,19 @@ Public Class SessionTests
         Assert.True(WaitFor(Function() Read(loginForm, Function() loginForm.lblConnectionStatus.Text) = "Connected", 90))
         Assert.True(WaitFor(Function() Scalar(Unacknowledged) = "0", 30))
         Assert.NotEqual(session, Comm.SessionId)
+    End Sub
+
+    <Fact>
+    Public Sub N5_AfterUtilitiesIsLeft_ANewConnectionLogsInAgain()
+        Dim util As UtilMenu = OpenUtilities()
+        Tap(util, Sub() util.BackButton.PerformClick())
+        Assert.True(WaitFor(Function() util.IsDisposed))
+        Dim session As String = Comm.SessionId
+
+        ' A new connection, as the reconnect thread makes one, is reported to the screens and logs in.
+        ConnectToServer()
+        Assert.True(WaitFor(Function() Comm.Connected AndAlso Comm.SessionId <> "" AndAlso Comm.SessionId <> session))
+        Assert.Equal("Connected", Read(LoginScreen(), Function() LoginScreen.lblConnectionStatus.Text))
     End Sub
 
     <Fact>
