@@ -197,6 +197,16 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub N18_Fan_LocksEveryTrack_UntilACarIsTicked()
+        Track("Y1")
+        [On](Of SelectFanInventoryDG)(Function(f) Say(Order(f.UcTracksListHALFDG1.dgvSelect, f.UcTracksListHALFDG1.dgvSelect.ColumnCount - 1)) AndAlso Press(f.BackButton1))
+        [On](Of SelectTrack)(Function(f) Press(f.BackButton1))
+        Pick("Fan")
+
+        Assert.Equal({"^ ^ ^ ^"}, said)
+    End Sub
+
+    <Fact>
     Public Sub N19_BadOrderLight_WithACode_RecordsALightBadOrderForTheCars()
         Track("P10")
         [On](Of SelectBadOrderInvDG)(Function(f) Tap(f.UcCarsForInventoryDG1.dgvSelect, 0, 1) AndAlso Press(f.btnBadLight))
