@@ -43,7 +43,6 @@ Public Class TrainMenuAction
                     lblLastEvent.Text = "Last Event - " & dstData.Tables(0).Rows(0).Item(1)
                     'set traindid for train details screen
                     mclsRCMBFunction.SetTrainID(dstData.Tables(0).Rows(0).Item(0))
-                    My.Settings.TrainID = dstData.Tables(0).Rows(0).Item(0)
                     _myOrigin = dstData.Tables(0).Rows(0).Item(4)
                     _myStatus = dstData.Tables(0).Rows(0).Item(3).ToString.ToUpper.Trim
                     LoadButtons(dstData)

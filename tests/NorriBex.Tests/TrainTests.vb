@@ -259,6 +259,35 @@ Public Class TrainTests
         Assert.Equal("<trainreport road='NRX' type='TL2'><train id='Q101' cntrl='1001'/><print hazmat='Y' queue='ALBPRT1'/></trainreport>", Queued())
     End Sub
 
+    <Fact>
+    Public Sub N33_TraceACarInAnotherTrain_BadOrdersItThere_AndTheMenuThenBadOrdersItsOwnTrain()
+        Pick("Trace")
+        Answer(Of TraceCarTrain)(Sub(t)
+                                     t.txtCarInit.Text = "CSXT"
+                                     t.txtCarnbr.Text = "140002"
+                                     t.btnTraceSelCar.PerformClick()
+                                 End Sub)
+        Answer(Of TraceCarTrainLocation)(Sub(l) l.btnTraceAction.PerformClick())
+        Answer(Of TrainMenuAction)(Sub(a) Tap(a.dgvSelect, "Bad Order"))
+        Answer(Of BadOrderTrainDG)(Sub(b) b.btnBadHeavy.PerformClick())
+        Answer(Of SelectBadOdrCdsTrainDG)(Sub(s) Tap(s.UcBadOrderCdsTrainDG1.dgvSelect, "WH"))
+        Accept()
+        Pick("Bad Order")
+        Answer(Of BadOrderTrainDG)(Sub(b)
+                                       Tap(b.UcCarsforTrainDG1.dgvSelect, 0)
+                                       b.btnBadHeavy.PerformClick()
+                                   End Sub)
+        Answer(Of SelectBadOdrCdsTrainDG)(Sub(s) Tap(s.UcBadOrderCdsTrainDG1.dgvSelect, "AB"))
+        Accept()
+        Leave()
+        Work(1001)
+
+        ' Reported: the second message named the traced car's train with the menu's control number.
+        Dim sent As String = Rows("select msgData from MsgQueue order by msgId")
+        Assert.Contains("<train id='Q102' cntrl='1002'/> <badorder code='WH' type='heavy'/> <cars> <car init='CSXT' nbr='140002'/>", sent)
+        Assert.Contains("<train id='Q101' cntrl='1001'/> <badorder code='AB' type='heavy'/> <cars> <car init='NRXU' nbr='103001'/>", sent)
+    End Sub
+
 #End Region
 
 #Region "Rules the jobs rest on"
