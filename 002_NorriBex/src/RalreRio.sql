@@ -1,7 +1,7 @@
 -- The local database of NorriBex (RalreRio.sdf), in the SQLite dialect that the SQL Server
 -- Compact replacement (stubs/SqlServerCe) runs on. Column order matters: the program inserts
 -- by ordinal (CommandType.TableDirect). Text compares without case, as in SQL Server Compact.
-create table Stations (StationId nvarchar collate nocase, StationName nvarchar collate nocase, InventoryLastUpdate datetime);
+create table Stations (StationId nvarchar collate nocase, StationName nvarchar collate nocase, LastUpdate datetime, InventoryLastUpdate datetime);
 create table Tracks (StationId nvarchar collate nocase, TrackId nvarchar collate nocase, TrackName nvarchar collate nocase, Unused3 nvarchar, Unused4 nvarchar, LastUpdate datetime, Type nvarchar collate nocase);
 create table BadOrderCodes (Code nvarchar collate nocase, Description nvarchar collate nocase);
 create table ChargeCodes (Code nvarchar collate nocase, Description nvarchar collate nocase);

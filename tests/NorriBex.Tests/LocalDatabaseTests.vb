@@ -29,4 +29,12 @@ Public Class LocalDatabaseTests
         Assert.Equal("BOSTON 01", CStr(cars.Tables(0).Rows(0)("blockto")).Trim)
     End Sub
 
+    <Fact>
+    Public Sub StationRefresh_StampsTheStations_ButLeavesTheirInventoryDateToTheInventoryRefresh()
+        Dim io As New MobileIO(FreshDatabase())
+        io.UpdateStations("<msg><liststations road='NRX'><station id='ALBANY'>Albany Yard</station></liststations></msg>")
+        Assert.False(io.IsInventoryDataFresh("ALBANY", 4))
+        Assert.Equal("1", Scalar("select count(*) from Stations where LastUpdate is not null and InventoryLastUpdate is null"))
+    End Sub
+
 End Class
