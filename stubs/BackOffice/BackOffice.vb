@@ -245,8 +245,8 @@ Module BackOfficeServer
         Return F(c.@init, 4) & F(c.@nbr, 6, True) & F(track, 10) & F(CStr(seq), 3, True) & F(c.@le, 2) & F(c.@type, 3) &
                F(c.@stcc, 7) & F(c.@commodity, 15) & F(c.@un, 6) & F(c.@blockto, 9) & F(c.@blocktoaddr, 3) &
                F(c.@switchto, 9) & F(c.@switchtoaddr, 3) & F(c.@length, 3, True) & F(c.@weight, 6, True) &
-               F(c.@badorder, 1) & F(c.@ai, 2) & F(c.@spot, 10) & F(c.@trackcode, 2) & F(c.@icroad, 4) & F(c.@lastmove, 4) &
-               F(c.@icdate, 8) & F(c.@ictime, 4) & F(c.@switchinstructions, 40) & F(c.@specialinstructions, 60)
+               F(c.@badorder, 1) & F(c.@ai, 2) & F(c.@track, 10) & F(c.@spot, 2) & F(c.@lastmove, 4) & F(c.@icroad, 4) &
+               F(c.@icdate, 8) & F(c.@ictime, 4) & F(c.@specialinstructions, 40) & F(c.@switchinstructions, 60)
     End Function
 
     ' The 17-character record MobileIO.UpdateTrainHeader reads.

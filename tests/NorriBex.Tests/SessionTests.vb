@@ -17,6 +17,9 @@ Public Class SessionTests
         Assert.Equal({"4", "11", "4", "4", "12", "4"}, {Scalar("select count(*) from Stations"), Scalar("select count(*) from Tracks"),
                      Scalar("select count(*) from BadOrderCodes"), Scalar("select count(*) from ChargeCodes"),
                      Scalar("select count(*) from Inventory"), Scalar("select count(*) from Employees")})
+        ' Each field of the server's car record is stored in the column of its name.
+        Assert.Equal({"D2", "SLR", "Spot at door 2", "Unload before Friday"}, {Scalar("select spot from Inventory where equipnbr = 73310"), Scalar("select icroad from Inventory where equipnbr = 73310"),
+                     Scalar("select switchinstructions from Inventory where equipnbr = 73310"), Scalar("select specialinstructions from Inventory where equipnbr = 73310")})
         ' Road settings, then the user's road settings.
         Assert.True(NorriBex.My.MySettings.Default.TrackEmployeeID)
         Assert.Equal("8", NorriBex.My.MySettings.Default.InventoryUpdateHours)
