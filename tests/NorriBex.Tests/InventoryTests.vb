@@ -118,6 +118,8 @@ Public Class InventoryTests
         Track("Y2")
         [On](Of SelectCarInventoryDG)(Function(f)
                                           Dim all As CheckAllButtonDG = f.UcCarsForInventoryDG1.CheckAllButtonDG1
+                                          ' With nothing ticked the button is off.
+                                          Say(f.btnCheckedCount.Enabled.ToString)
                                           Press(all)
                                           Say(f.txtSelCount.Text & " " & all.Text)
                                           Press(all)
@@ -128,7 +130,7 @@ Public Class InventoryTests
         Confirm()
         Pick("Load")
 
-        Assert.Equal({"2 Clear All Cars", "0 Select All Cars", "2 Car(s) Loaded"}, said)
+        Assert.Equal({"False", "2 Clear All Cars", "0 Select All Cars", "2 Car(s) Loaded"}, said)
         Assert.Equal("L|L", Rows("select loadempty from Inventory where trackid = 'Y2'"))
         Assert.Equal("ALBANY Y2 LOAD", Rows("select FromStation, FromTrack, EventType from FunctionHeader"))
         Assert.Equal("2", Scalar("select count(*) from FunctionDetail"))
