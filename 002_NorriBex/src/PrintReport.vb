@@ -27,6 +27,7 @@ Public Class PrintReport
         GetPrinterList()
         GetReportList()
         GetRoadDefaults()
+        MultiFormAdjustment(Me)
     End Sub
 
     Private Sub GetPrinterList()

@@ -101,7 +101,6 @@ Partial Class SelectTracks
         '
         'SelectTracks
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(786, 562)
         Me.Controls.Add(Me.UcTrackMultiSelect1)

@@ -248,6 +248,8 @@ Public Class InventoryTests
     <Fact>
     Public Sub N22_Print_IsOnlyOfferedWhileConnected_AndSendsOneReportRequestPerTrack()
         [On](Of SelectTracks)(Function(f)
+                                  ' Both screens open over the inventory menu, at its place and size.
+                                  Assert.Equal((menu.Location, menu.ClientSize), (f.Location, f.ClientSize))
                                   Tap(f.UcTrackMultiSelect1.dgvSelectTracks, 0, 1)
                                   Say(f.CountCheckedButton1.Text & " " & f.CountCheckedButton1.Enabled)
                                   ' There is no server here, so the disabled button's handler is run as
@@ -256,6 +258,7 @@ Public Class InventoryTests
                                   Return True
                               End Function)
         [On](Of PrintReport)(Function(f)
+                                 Assert.Equal((menu.Location, menu.ClientSize), (f.Location, f.ClientSize))
                                  Say(f.lblHeader.Text)
                                  f.cbPrinter.SelectedValue = "BOSPRT1"
                                  f.cbReportType.SelectedValue = "SW2"

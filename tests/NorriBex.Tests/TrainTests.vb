@@ -248,6 +248,8 @@ Public Class TrainTests
     Public Sub N34_PrintTrainList_ToTheChosenPrinter_SendsTheReportRequest()
         Pick("Print")
         Answer(Of PrintReport)(Sub(p)
+                                   ' Over the train menu, at its place and size.
+                                   Assert.Equal((p.Owner.Location, p.Owner.ClientSize), (p.Location, p.ClientSize))
                                    p.cbReportType.SelectedValue = "TL2"
                                    p.btnAccept.PerformClick()
                                End Sub)
