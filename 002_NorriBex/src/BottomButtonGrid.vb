@@ -40,7 +40,7 @@ Public Class BottomButtonGrid
         ' Errors from an unset ucCurDGV or an empty grid (index -1) are ignored.
         On Error Resume Next
         ' With 40 rows, row index 39 is scrolled to the top.
-        _ucCurDGV.FirstDisplayedScrollingRowIndex = _ucCurDGV.RowCount - 1
+        ScrollGridTo(_ucCurDGV, _ucCurDGV.RowCount - 1)
     End Sub
 
     Private Sub BottomButtonGrid_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint

@@ -72,6 +72,7 @@ Partial Class InvTraceMenu
         DataGridViewCellStyle4.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.dgvSelect.DefaultCellStyle = DataGridViewCellStyle4
         Me.dgvSelect.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
+        Me.dgvSelect.ReadOnly = True
         Me.dgvSelect.Font = My.MySettings.Default.gridlists
         resources.ApplyResources(Me.dgvSelect, "dgvSelect")
         Me.dgvSelect.MultiSelect = False

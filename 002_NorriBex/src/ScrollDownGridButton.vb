@@ -26,10 +26,10 @@ Public Class ScrollDownGridButton
         ' px rows pages by 12 - 2 = 10 rows.
         iCurHeight = CInt((_ucCurDGV.Height / _ucCurDGV.Rows(0).Height) - 2)
         If (_ucCurDGV.FirstDisplayedScrollingRowIndex + iCurHeight) < _ucCurDGV.RowCount Then
-            _ucCurDGV.FirstDisplayedScrollingRowIndex = (_ucCurDGV.FirstDisplayedScrollingRowIndex + iCurHeight)
+            ScrollGridTo(_ucCurDGV, _ucCurDGV.FirstDisplayedScrollingRowIndex + iCurHeight)
         Else
             ' Past the end, the last row is shown instead.
-            _ucCurDGV.FirstDisplayedScrollingRowIndex = _ucCurDGV.RowCount - 1
+            ScrollGridTo(_ucCurDGV, _ucCurDGV.RowCount - 1)
         End If
     End Sub
     ''' <summary>

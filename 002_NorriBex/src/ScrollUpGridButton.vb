@@ -27,9 +27,9 @@ Public Class ScrollUpGridButton
         iCurHeight = CInt((_ucCurDGV.Height / _ucCurDGV.Rows(0).Height) - 2)
         ' A page that would reach row 0 or above it stops at the first row.
         If (_ucCurDGV.FirstDisplayedScrollingRowIndex - iCurHeight) > 0 Then
-            _ucCurDGV.FirstDisplayedScrollingRowIndex = (_ucCurDGV.FirstDisplayedScrollingRowIndex - iCurHeight)
+            ScrollGridTo(_ucCurDGV, _ucCurDGV.FirstDisplayedScrollingRowIndex - iCurHeight)
         Else
-            _ucCurDGV.FirstDisplayedScrollingRowIndex = 0
+            ScrollGridTo(_ucCurDGV, 0)
         End If
     End Sub
     Private Sub ScrollUpGridButton_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint

@@ -139,7 +139,7 @@ Partial Class SelectTrain
         '
         'TrainControlNumber
         '
-        Me.TrainControlNumber.DataPropertyName = "TrainControlNbr"
+        Me.TrainControlNumber.DataPropertyName = "traincontrolNbr"
         Me.TrainControlNumber.Frozen = True
         resources.ApplyResources(Me.TrainControlNumber, "TrainControlNumber")
         Me.TrainControlNumber.Name = "TrainControlNumber"
@@ -148,7 +148,7 @@ Partial Class SelectTrain
         'TrainInfo
         '
         Me.TrainInfo.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCellsExceptHeader
-        Me.TrainInfo.DataPropertyName = "TrainID"
+        Me.TrainInfo.DataPropertyName = "trainid"
         DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle5.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle5.ForeColor = System.Drawing.Color.Black
@@ -180,7 +180,7 @@ Partial Class SelectTrain
         'TrainLocation
         '
         Me.TrainLocation.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCellsExceptHeader
-        Me.TrainLocation.DataPropertyName = "location"
+        Me.TrainLocation.DataPropertyName = "Location"
         DataGridViewCellStyle7.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle7.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle7.ForeColor = System.Drawing.Color.Black

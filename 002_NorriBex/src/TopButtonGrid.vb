@@ -83,7 +83,7 @@ Public Class TopButtonGrid
         ' Any error is ignored, such as no grid assigned or a grid with no rows, so the click then
         ' does nothing.
         On Error Resume Next
-        _ucCurDGV.FirstDisplayedScrollingRowIndex = 0
+        ScrollGridTo(_ucCurDGV, 0)
     End Sub
 
     ''' <summary>

@@ -83,6 +83,7 @@ Partial Class TrainMenu
         DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.dgvSelect.DefaultCellStyle = DataGridViewCellStyle3
         Me.dgvSelect.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
+        Me.dgvSelect.ReadOnly = True
         Me.dgvSelect.Font = My.MySettings.Default.gridlists
         resources.ApplyResources(Me.dgvSelect, "dgvSelect")
         Me.dgvSelect.MultiSelect = False

@@ -179,7 +179,7 @@ Partial Class UCCarsTrainReseqDG
         'SeqID
         '
         Me.SeqID.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.[None]
-        Me.SeqID.DataPropertyName = "SeqID"
+        Me.SeqID.DataPropertyName = "seqID"
         resources.ApplyResources(Me.SeqID, "SeqID")
         Me.SeqID.Name = "SeqID"
         Me.SeqID.ReadOnly = True
@@ -189,7 +189,7 @@ Partial Class UCCarsTrainReseqDG
         'Seq
         '
         Me.Seq.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.Seq.DataPropertyName = "seqno"
+        Me.Seq.DataPropertyName = "seqNo"
         DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
         DataGridViewCellStyle5.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle5.ForeColor = System.Drawing.Color.Black
@@ -225,7 +225,7 @@ Partial Class UCCarsTrainReseqDG
         'EquipNbr
         '
         Me.EquipNbr.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.EquipNbr.DataPropertyName = "Equipnbr"
+        Me.EquipNbr.DataPropertyName = "equipnbr"
         DataGridViewCellStyle7.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
         DataGridViewCellStyle7.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle7.ForeColor = System.Drawing.Color.Black
@@ -243,7 +243,7 @@ Partial Class UCCarsTrainReseqDG
         'LoadEmpty
         '
         Me.LoadEmpty.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.LoadEmpty.DataPropertyName = "LoadEmpty"
+        Me.LoadEmpty.DataPropertyName = "loadempty"
         DataGridViewCellStyle8.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle8.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle8.ForeColor = System.Drawing.Color.Black
@@ -329,7 +329,7 @@ Partial Class UCCarsTrainReseqDG
         'UNNANbr
         '
         Me.UNNANbr.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.UNNANbr.DataPropertyName = "UNNANbr"
+        Me.UNNANbr.DataPropertyName = "UNNAnbr"
         DataGridViewCellStyle14.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle14.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle14.ForeColor = System.Drawing.Color.Black

@@ -202,7 +202,7 @@ Partial Class UCCarsforTraceDG
         'Seq
         '
         Me.Seq.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.Seq.DataPropertyName = "seqno"
+        Me.Seq.DataPropertyName = "SeqNo"
         DataGridViewCellStyle22.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
         DataGridViewCellStyle22.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle22.ForeColor = System.Drawing.Color.Black
@@ -236,7 +236,7 @@ Partial Class UCCarsforTraceDG
         'EquipNbr
         '
         Me.EquipNbr.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.EquipNbr.DataPropertyName = "Equipnbr"
+        Me.EquipNbr.DataPropertyName = "equipnbr"
         DataGridViewCellStyle24.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
         DataGridViewCellStyle24.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle24.ForeColor = System.Drawing.Color.Black
@@ -253,7 +253,7 @@ Partial Class UCCarsforTraceDG
         'LoadEmpty
         '
         Me.LoadEmpty.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.LoadEmpty.DataPropertyName = "LoadEmpty"
+        Me.LoadEmpty.DataPropertyName = "loadempty"
         DataGridViewCellStyle25.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle25.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle25.ForeColor = System.Drawing.Color.Black
@@ -334,7 +334,7 @@ Partial Class UCCarsforTraceDG
         'UNNANbr
         '
         Me.UNNANbr.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.UNNANbr.DataPropertyName = "UNNANbr"
+        Me.UNNANbr.DataPropertyName = "UNNAnbr"
         DataGridViewCellStyle30.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle30.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle30.ForeColor = System.Drawing.Color.Black

@@ -141,7 +141,7 @@ Partial Class UpdateTrains
         '
         'TrainHeaderId
         '
-        Me.TrainHeaderId.DataPropertyName = "HeaderId"
+        Me.TrainHeaderId.DataPropertyName = "headerid"
         Me.TrainHeaderId.Frozen = True
         resources.ApplyResources(Me.TrainHeaderId, "TrainHeaderId")
         Me.TrainHeaderId.Name = "TrainHeaderId"
@@ -173,7 +173,7 @@ Partial Class UpdateTrains
         'TrainStatus
         '
         Me.TrainStatus.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.TrainStatus.DataPropertyName = "Status"
+        Me.TrainStatus.DataPropertyName = "status"
         DataGridViewCellStyle4.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle4.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle4.ForeColor = System.Drawing.Color.Black
@@ -203,7 +203,7 @@ Partial Class UpdateTrains
         'LastUpdateDate
         '
         Me.LastUpdateDate.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
-        Me.LastUpdateDate.DataPropertyName = "LastUpdate"
+        Me.LastUpdateDate.DataPropertyName = "lastupdate"
         resources.ApplyResources(Me.LastUpdateDate, "LastUpdateDate")
         Me.LastUpdateDate.Name = "LastUpdateDate"
         Me.LastUpdateDate.ReadOnly = True

@@ -73,6 +73,7 @@ Partial Class UtilMenu
         DataGridViewCellStyle4.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.dgvmenu.DefaultCellStyle = DataGridViewCellStyle4
         Me.dgvmenu.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
+        Me.dgvmenu.ReadOnly = True
         Me.dgvmenu.Font = My.MySettings.Default.gridlists
         resources.ApplyResources(Me.dgvmenu, "dgvmenu")
         Me.dgvmenu.MultiSelect = False

@@ -1142,8 +1142,28 @@ Module modAdmin
         ' greater-than-zero test.
         If iRowNbr > 0 Then
             cControl.Rows(iRowNbr).Selected = True
-            cControl.FirstDisplayedCell = cControl.Item(0, iRowNbr)
+            ScrollGridTo(cControl, iRowNbr)
         End If
+    End Sub
+
+    ''** Routine shows a row at the top of a grid, keeping the ticked and selected rows
+    Public Sub ScrollGridTo(ByVal oDG As DataGridView, ByVal iRow As Integer)
+        ' Mono only stores FirstDisplayedScrollingRowIndex (the buttons and the grids' Scroll
+        ' handlers read it back), so it is given the row that will be shown first; moving the
+        ' current cell scrolls just far enough to show it, so it moves to the first row, then to the
+        ' row that ends the page starting at iRow. The selection it moves is put back.
+        Dim oRows As DataGridViewSelectedRowCollection = oDG.SelectedRows
+        Dim oCells As DataGridViewSelectedCellCollection = oDG.SelectedCells
+        oDG.FirstDisplayedScrollingRowIndex = Math.Min(iRow, oDG.RowCount - oDG.DisplayedRowCount(False))
+        oDG.CurrentCell = oDG.Item(0, 0)
+        oDG.CurrentCell = oDG.Item(0, Math.Min(iRow + oDG.DisplayedRowCount(False) - 1, oDG.RowCount - 1))
+        oDG.ClearSelection()
+        For Each oRow As DataGridViewRow In oRows
+            oRow.Selected = True
+        Next
+        For Each oCell As DataGridViewCell In oCells
+            oCell.Selected = True
+        Next
     End Sub
 
     ''** Routine to Recheck Selected Rows

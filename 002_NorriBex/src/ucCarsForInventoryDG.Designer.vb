@@ -398,7 +398,7 @@ Partial Class ucCarsForInventoryDG
         'SwitchTo
         '
         Me.SwitchTo.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.SwitchTo.DataPropertyName = "SwitchTo"
+        Me.SwitchTo.DataPropertyName = "switchto"
         DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle5.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle5.ForeColor = System.Drawing.Color.Black

@@ -384,7 +384,7 @@ Partial Class ucCarsForInventoryHALFDG
         'SwitchTo
         '
         Me.SwitchTo.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.SwitchTo.DataPropertyName = "SwitchTo"
+        Me.SwitchTo.DataPropertyName = "switchto"
         DataGridViewCellStyle12.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle12.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle12.ForeColor = System.Drawing.Color.Black
@@ -429,7 +429,7 @@ Partial Class ucCarsForInventoryHALFDG
         'unnanbr
         '
         Me.unnanbr.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.unnanbr.DataPropertyName = "UNNAnbr"
+        Me.unnanbr.DataPropertyName = "UNNANbr"
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle2.ForeColor = System.Drawing.Color.Black

@@ -296,7 +296,7 @@ Partial Class ucCarsForTRACEINVDG
         'SwitchTo
         '
         Me.SwitchTo.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.SwitchTo.DataPropertyName = "SwitchTo"
+        Me.SwitchTo.DataPropertyName = "switchto"
         DataGridViewCellStyle15.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle15.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle15.ForeColor = System.Drawing.Color.Black

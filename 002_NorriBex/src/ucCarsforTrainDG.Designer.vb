@@ -172,7 +172,7 @@ Partial Class UCCarsforTrainDG
         'Seq
         '
         Me.Seq.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.Seq.DataPropertyName = "seqno"
+        Me.Seq.DataPropertyName = "SeqNo"
         DataGridViewCellStyle8 = New System.Windows.Forms.DataGridViewCellStyle()
         DataGridViewCellStyle8.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
         DataGridViewCellStyle8.BackColor = System.Drawing.SystemColors.ButtonFace
@@ -208,7 +208,7 @@ Partial Class UCCarsforTrainDG
         'EquipNbr
         '
         Me.EquipNbr.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.EquipNbr.DataPropertyName = "Equipnbr"
+        Me.EquipNbr.DataPropertyName = "equipnbr"
         DataGridViewCellStyle10 = New System.Windows.Forms.DataGridViewCellStyle()
         DataGridViewCellStyle10.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
         DataGridViewCellStyle10.BackColor = System.Drawing.SystemColors.ButtonFace
@@ -226,7 +226,7 @@ Partial Class UCCarsforTrainDG
         'LoadEmpty
         '
         Me.LoadEmpty.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.LoadEmpty.DataPropertyName = "LoadEmpty"
+        Me.LoadEmpty.DataPropertyName = "loadempty"
         DataGridViewCellStyle11 = New System.Windows.Forms.DataGridViewCellStyle()
         DataGridViewCellStyle11.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle11.BackColor = System.Drawing.SystemColors.ButtonFace
@@ -312,7 +312,7 @@ Partial Class UCCarsforTrainDG
         'UNNANbr
         '
         Me.UNNANbr.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.UNNANbr.DataPropertyName = "UNNANbr"
+        Me.UNNANbr.DataPropertyName = "UNNAnbr"
         DataGridViewCellStyle17 = New System.Windows.Forms.DataGridViewCellStyle()
         DataGridViewCellStyle17.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle17.BackColor = System.Drawing.SystemColors.ButtonFace

@@ -179,7 +179,7 @@ Partial Class ucStationMultiSelect
         '
         'Checked
         '
-        Me.Checked.DataPropertyName = "checked"
+        Me.Checked.DataPropertyName = "Checked"
         resources.ApplyResources(Me.Checked, "Checked")
         Me.Checked.Name = "Checked"
         Me.Checked.ReadOnly = True

@@ -154,7 +154,7 @@ Partial Class ucTrackMultiSelect
         'trackID
         '
         Me.trackID.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.trackID.DataPropertyName = "Trackid"
+        Me.trackID.DataPropertyName = "TrackID"
         DataGridViewCellStyle8.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle8.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle8.ForeColor = System.Drawing.Color.Black
@@ -170,7 +170,7 @@ Partial Class ucTrackMultiSelect
         'Tracks
         '
         Me.Tracks.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.Tracks.DataPropertyName = "trackname"
+        Me.Tracks.DataPropertyName = "TrackName"
         DataGridViewCellStyle9.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle9.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle9.ForeColor = System.Drawing.Color.Black

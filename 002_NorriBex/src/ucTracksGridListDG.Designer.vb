@@ -128,7 +128,7 @@ Partial Class ucTracksGridListDG
         'trackID
         '
         Me.trackID.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.trackID.DataPropertyName = "Trackid"
+        Me.trackID.DataPropertyName = "TrackID"
         DataGridViewCellStyle4.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle4.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle4.ForeColor = System.Drawing.Color.Black
@@ -145,7 +145,7 @@ Partial Class ucTracksGridListDG
         'Tracks
         '
         Me.Tracks.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.Tracks.DataPropertyName = "trackname"
+        Me.Tracks.DataPropertyName = "TrackName"
         DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle5.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle5.ForeColor = System.Drawing.Color.Black

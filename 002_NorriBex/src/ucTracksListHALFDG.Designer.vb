@@ -138,7 +138,7 @@ Partial Class ucTracksListHALFDG
         'trackID
         '
         Me.trackID.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.trackID.DataPropertyName = "Trackid"
+        Me.trackID.DataPropertyName = "TrackID"
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle1.ForeColor = System.Drawing.Color.Black
@@ -155,7 +155,7 @@ Partial Class ucTracksListHALFDG
         'Tracks
         '
         Me.Tracks.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
-        Me.Tracks.DataPropertyName = "trackname"
+        Me.Tracks.DataPropertyName = "TrackName"
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.ButtonFace
         DataGridViewCellStyle2.ForeColor = System.Drawing.Color.Black

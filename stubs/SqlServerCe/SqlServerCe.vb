@@ -488,7 +488,8 @@ Namespace System.Data.SqlServerCe
         Friend Shared Function Translate(ByVal sql As String) As String
             Dim tokens As List(Of String) = Tokenize(sql)
             ' In the outer select list a plain "t.col" is named "col", as T-SQL names it, so that
-            ' ORDER BY col finds it even when a joined table has a column of that name too.
+            ' ORDER BY col finds it even when a joined table has a column of that name too; a plain
+            ' "col" keeps the query's spelling, as T-SQL names it (SQLite would take the table's).
             Dim depth As Integer = 0
             Dim inSelectList As Boolean = False
             For i As Integer = 0 To tokens.Count - 1
@@ -497,9 +498,10 @@ Namespace System.Data.SqlServerCe
                 If t = ")" Then depth -= 1
                 If depth = 0 AndAlso t = "select" Then inSelectList = True
                 If depth = 0 AndAlso t = "from" Then inSelectList = False
-                If inSelectList AndAlso depth = 0 AndAlso Regex.IsMatch(t, "^[a-z_]\w*\.[a-z_]\w*$") Then
+                If inSelectList AndAlso depth = 0 AndAlso Regex.IsMatch(t, "^[a-z_]\w*(\.[a-z_]\w*)?$") Then
                     Dim nxt As String = Neighbour(tokens, i, 1).ToLowerInvariant
-                    If nxt = "," OrElse nxt = "from" Then tokens(i) &= " as " & tokens(i).Substring(tokens(i).IndexOf("."c) + 1)
+                    Dim prv As String = Neighbour(tokens, i, -1).ToLowerInvariant
+                    If (nxt = "," OrElse nxt = "from") AndAlso (t.Contains(".") OrElse prv = "," OrElse prv = "select" OrElse prv = "distinct") Then tokens(i) &= " as " & tokens(i).Substring(tokens(i).IndexOf("."c) + 1)
                 End If
                 If t = "+" AndAlso Not (IsNumber(Neighbour(tokens, i, -1)) OrElse IsNumber(Neighbour(tokens, i, 1))) Then tokens(i) = "||"
                 If t = "@@identity" Then tokens(i) = "last_insert_rowid()"

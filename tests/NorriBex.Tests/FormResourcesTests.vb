@@ -16,4 +16,14 @@ Public Class FormResourcesTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CarList_ImageColumns_TakeTheirBlankImageForUntickedRows()
+        ' The designer reads it from the .resx, which held none (GetObject returned Nothing).
+        Using cars As New ucCarsForInventoryDG
+            For Each c As DataGridViewColumn In cars.dgvSelect.Columns
+                If TypeOf c Is DataGridViewImageColumn Then Assert.IsType(Of Drawing.Bitmap)(c.DefaultCellStyle.NullValue)
+            Next
+        End Using
+    End Sub
+
 End Class

@@ -352,6 +352,62 @@ Public Class InventoryTests
         Assert.Equal({"Unable to locate car XXXX 1", "Acme Plastics", "0"}, said)
     End Sub
 
+    <Fact>
+    Public Sub Lists_ATapOnAnyColumnHeader_SortsTheTrackListAndTheCarList()
+        ' Reported: a tap on "Track" or "Switch To" ended every window (Mono matches a column's
+        ' binding name to the query's column with case).
+        [On](Of SelectTrack)(Function(f) TapHeaders(f.UcTracksGridListDG1.dgvSelectTracks, 0) AndAlso Say(Order(f.UcTracksGridListDG1.dgvSelectTracks, 0)) AndAlso TapText(f.UcTracksGridListDG1.dgvSelectTracks, 0, "Y1"))
+        [On](Of SelectCarInventoryDG)(Function(f) TapHeaders(f.UcCarsForInventoryDG1.dgvSelect, 4) AndAlso Say(Order(f.UcCarsForInventoryDG1.dgvSelect)) AndAlso Press(f.BackButton1))
+        [On](Of SelectTrack)(Function(f) Press(f.BackButton1))
+        Pick("Unload")
+
+        Assert.Equal({"Y2 Y1 P10", "100234 42017"}, said)
+    End Sub
+
+    <Fact>
+    Public Sub InvMenu_ATappedRow_AnswersAgainAfterBack()
+        ' Reported: Mono began an edit in a tapped row that was already current, and after Back the
+        ' next tap only placed a caret in it.
+        menu = New InvMenu
+        menu.Show()
+        Settle()
+        For i As Integer = 1 To 2
+            [On](Of SelectTrack)(Function(f) Press(f.BackButton1))
+            Run(Sub() MouseTap(menu.dgvSelect, 0, RowOf(menu.dgvSelect, 0, "Move")))
+            Assert.False(menu.dgvSelect.IsCurrentCellInEditMode)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CarList_ShowsTheTracedCar_AndItsScrollButtonsMoveTheList_KeepingTheTickedAndSelectedRows()
+        ' Reported: with more cars than fit, the list stayed at its first rows (Mono stores
+        ' FirstDisplayedScrollingRowIndex without scrolling).
+        For i As Integer = 1 To 20
+            Execute(String.Format("Insert Into Inventory (equipinit, equipnbr, stationid, trackid, tracksequence, loadempty) Values ('TTGX', {0}, 'ALBANY', 'S1', {1}, 'E')", 900000 + i, i))
+        Next
+        [On](Of SelectTraceInv)(Function(f) TypeCar(f, "TTGX", "900015"))
+        [On](Of SelectTraceInvLocation)(Function(f) Press(f.btnAction))
+        [On](Of InvTraceMenu)(Function(f) TapText(f.dgvSelect, 0, "Load"))
+        [On](Of SelectCarInventoryDG)(Function(f)
+                                          Dim uc As ucCarsForInventoryDG = f.UcCarsForInventoryDG1
+                                          Dim before As String = Marks(uc.dgvSelect)
+                                          Say(FirstShown(uc.dgvSelect) & " " & before)
+                                          For Each b As Button In {uc.TopButtonGrid1, uc.ScrollDownGridButton1, uc.BottomButtonGrid1, uc.ScrollUpGridButton1}
+                                              Press(b)
+                                              Say(FirstShown(uc.dgvSelect))
+                                          Next
+                                          Say(Marks(uc.dgvSelect))
+                                          Return Press(f.BackButton1)
+                                      End Function)
+        [On](Of InvTraceMenu)(Function(f) Press(f.BackButton1))
+        [On](Of SelectTraceInvLocation)(Function(f) Press(f.BackButton1))
+        LeaveTrace()
+        Pick("Trace")
+
+        ' The traced car (row 14) is ticked and in view: the list scrolls no further than row 11.
+        Assert.Equal({"11 14 / 0,14", "0", "9", "11", "2", "14 / 0,14"}, said)
+    End Sub
+
 #End Region
 
 #Region "Driving the screens"
@@ -493,6 +549,27 @@ Public Class InventoryTests
     Private Function Say(ByVal text As String) As Boolean
         said.Add(text)
         Return True
+    End Function
+
+    ''' <summary>A finger's tap on a cell, down and up, as the grid gets it from the mouse.</summary>
+    Private Shared Sub MouseTap(ByVal grid As DataGridView, ByVal column As Integer, ByVal row As Integer)
+        Dim r As Drawing.Rectangle = grid.GetCellDisplayRectangle(column, row, False)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        For Each name As String In {"OnMouseDown", "OnMouseUp"}
+            GetType(DataGridView).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {e})
+        Next
+    End Sub
+
+    ''' <summary>The row shown first under the headers.</summary>
+    Private Shared Function FirstShown(ByVal grid As DataGridView) As String
+        Return grid.HitTest(2, grid.ColumnHeadersHeight + 2).RowIndex.ToString
+    End Function
+
+    ''' <summary>The ticked rows (marker in the last column), then the selected ones.</summary>
+    Private Shared Function Marks(ByVal grid As DataGridView) As String
+        Dim rows As IEnumerable(Of DataGridViewRow) = grid.Rows.Cast(Of DataGridViewRow)()
+        Return String.Join(",", rows.Where(Function(r) CStr(r.Cells(grid.ColumnCount - 1).Value) <> "").Select(Function(r) r.Index)) & " / " &
+               String.Join(",", rows.Where(Function(r) r.Selected).Select(Function(r) r.Index))
     End Function
 
     ''' <summary>The car numbers of the grid (column 4) or another column, in the order shown.</summary>

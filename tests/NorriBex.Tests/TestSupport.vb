@@ -26,4 +26,17 @@ Friend Module TestSupport
         Return value
     End Function
 
+    ''' <summary>Taps the header of every shown data column as a finger does, then the given column's twice.</summary>
+    Friend Function TapHeaders(ByVal grid As DataGridView, ByVal column As Integer) As Boolean
+        Dim taps As New List(Of Integer)
+        For Each c As DataGridViewColumn In grid.Columns
+            If c.Visible AndAlso c.IsDataBound Then taps.Add(c.Index)
+        Next
+        taps.AddRange({column, column})
+        For Each c As Integer In taps
+            GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellMouseEventArgs(c, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+        Next
+        Return True
+    End Function
+
 End Module

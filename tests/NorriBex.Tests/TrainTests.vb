@@ -328,6 +328,24 @@ Public Class TrainTests
                       "Unable to locate car XXXX 9"}, said)
     End Sub
 
+    <Fact>
+    Public Sub Lists_ATapOnAnyColumnHeader_SortsTheTrainListAndItsCars()
+        ' Reported with the track and car lists: a header tap ended every window (Mono matches a
+        ' column's binding name to the query's column with case).
+        Pick("View Cars in Train")
+        Answer(Of ViewCarsTrainDG)(Sub(v)
+                                       TapHeaders(v.UcCarsforTrainDG1.dgvSelect, 4)
+                                       said.Add(Captions(v.UcCarsforTrainDG1.dgvSelect, 4))
+                                       v.BackButton1.PerformClick()
+                                   End Sub)
+        Leave()
+        Dim list As SelectTrain = Work(1001)
+        TapHeaders(list.dgvSelectTrainBtn, 2)
+        said.Add(Captions(list.dgvSelectTrainBtn, 2))
+
+        Assert.Equal({"103002,103001,55210", "Q105,Q104,Q103,Q102,Q101"}, said)
+    End Sub
+
 #End Region
 
 #Region "Driving the screens"
@@ -471,10 +489,10 @@ Public Class TrainTests
         Throw New InvalidOperationException(text & " not listed")
     End Sub
 
-    Private Shared Function Captions(ByVal grid As DataGridView) As String
+    Private Shared Function Captions(ByVal grid As DataGridView, Optional ByVal column As Integer = 0) As String
         Dim list As New List(Of String)
         For i As Integer = 0 To grid.RowCount - 1
-            list.Add(CStr(grid.Item(0, i).Value))
+            list.Add(CStr(grid.Item(column, i).Value))
         Next
         Return String.Join(",", list)
     End Function
