@@ -216,13 +216,7 @@ Public Class TrainTests
 
     <Fact>
     Public Sub N33_TraceACarOnATrack_ThenPickItUp_MovesItIntoTheTrain()
-        Pick("Trace")
-        Answer(Of TraceCarTrain)(Sub(t)
-                                     t.txtCarInit.Text = "GATX"
-                                     t.txtCarnbr.Text = "42017"
-                                     t.btnTraceSelCar.PerformClick()
-                                 End Sub)
-        Answer(Of TraceCarTrainLocation)(Sub(l) l.btnTraceAction.PerformClick())
+        TraceAndAct("GATX", "42017")
         Answer(Of TrainMenuAction)(Sub(a)
                                        said.Add(Captions(a.dgvSelect))
                                        Tap(a.dgvSelect, "Pick Up")
@@ -263,13 +257,7 @@ Public Class TrainTests
 
     <Fact>
     Public Sub N33_TraceACarInAnotherTrain_BadOrdersItThere_AndTheMenuThenBadOrdersItsOwnTrain()
-        Pick("Trace")
-        Answer(Of TraceCarTrain)(Sub(t)
-                                     t.txtCarInit.Text = "CSXT"
-                                     t.txtCarnbr.Text = "140002"
-                                     t.btnTraceSelCar.PerformClick()
-                                 End Sub)
-        Answer(Of TraceCarTrainLocation)(Sub(l) l.btnTraceAction.PerformClick())
+        TraceAndAct("CSXT", "140002")
         Answer(Of TrainMenuAction)(Sub(a) Tap(a.dgvSelect, "Bad Order"))
         Answer(Of BadOrderTrainDG)(Sub(b) b.btnBadHeavy.PerformClick())
         Answer(Of SelectBadOdrCdsTrainDG)(Sub(s) Tap(s.UcBadOrderCdsTrainDG1.dgvSelect, "WH"))
@@ -436,6 +424,17 @@ Public Class TrainTests
     End Sub
 
     ''' <summary>Taps the train menu's row once the menu is built.</summary>
+    ''' <summary>Trace on the train menu: the car is looked up and acted on.</summary>
+    Private Sub TraceAndAct(ByVal init As String, ByVal nbr As String)
+        Pick("Trace")
+        Answer(Of TraceCarTrain)(Sub(t)
+                                     t.txtCarInit.Text = init
+                                     t.txtCarnbr.Text = nbr
+                                     t.btnTraceSelCar.PerformClick()
+                                 End Sub)
+        Answer(Of TraceCarTrainLocation)(Sub(l) l.btnTraceAction.PerformClick())
+    End Sub
+
     Private Sub Pick(ByVal caption As String)
         Answer(Of TrainMenu)(Sub(m) Tap(m.dgvSelect, caption), Function(m) Captions(m.dgvSelect).Contains(caption) AndAlso Not m.tWait.Enabled)
     End Sub
