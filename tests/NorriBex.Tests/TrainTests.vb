@@ -423,7 +423,6 @@ Public Class TrainTests
             End Function))
     End Sub
 
-    ''' <summary>Taps the train menu's row once the menu is built.</summary>
     ''' <summary>Trace on the train menu: the car is looked up and acted on.</summary>
     Private Sub TraceAndAct(ByVal init As String, ByVal nbr As String)
         Pick("Trace")
@@ -435,6 +434,7 @@ Public Class TrainTests
         Answer(Of TraceCarTrainLocation)(Sub(l) l.btnTraceAction.PerformClick())
     End Sub
 
+    ''' <summary>Taps the train menu's row once the menu is built.</summary>
     Private Sub Pick(ByVal caption As String)
         Answer(Of TrainMenu)(Sub(m) Tap(m.dgvSelect, caption), Function(m) Captions(m.dgvSelect).Contains(caption) AndAlso Not m.tWait.Enabled)
     End Sub
