@@ -150,17 +150,17 @@ Public Class ChangeDateTime
             End If
 
             ' After clamping, the hour may fall outside 1 to 12. This folds it back into 12-hour
-            ' display and adjusts AM/PM.
+            ' display (a fold onto 0 shows 12) and adjusts AM/PM.
             Select Case iHour
                 Case Is < 0
-                    txtHours.Text = iHour + (iDifference - CInt(My.Settings.TimeAdjustmentHours.Trim))
+                    txtHours.Text = (iHour + 23) Mod 12 + 1
                     If txtNotation.Text = "PM" Then
                         txtNotation.Text = "AM"
                     End If
                 Case Is = 0
                     txtHours.Text = 12
                 Case Is > 12
-                    txtHours.Text = iHour - 12
+                    txtHours.Text = (iHour - 1) Mod 12 + 1
                     If txtNotation.Text = "AM" Then
                         txtNotation.Text = "PM"
                     End If

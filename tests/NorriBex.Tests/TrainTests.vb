@@ -348,6 +348,21 @@ Public Class TrainTests
     End Sub
 
     <Fact>
+    Public Sub ChangeDateTime_TheDayBeforeOrAfterThatTheCalendarOffers_GivesTheTimeAtTheLimit()
+        ' Limits that make the calendar offer yesterday to a time of 12 AM, then tomorrow to 11 PM.
+        Pick("Depart Train")
+        ChangeDay(Date.Now.Hour + 1, "12", "AM", Date.Today.AddDays(-1))
+        ChangeDay(25 - Date.Now.Hour, "11", "PM", Date.Today.AddDays(1))
+        Accept()
+        Leave()
+        Work(1001)
+
+        Dim tomorrow As String = Format(Date.Today.AddDays(1), "yyyy-MM-dd 01:00")
+        Assert.Equal({Format(Date.Today.AddDays(-1), "yyyy-MM-dd 23:00"), tomorrow, "Train Departed"}, said)
+        Assert.Equal(tomorrow, Format(CDate(Rows("select EventDateTime from FunctionHeader")), "yyyy-MM-dd HH:00"))
+    End Sub
+
+    <Fact>
     Public Sub Lists_ATapOnAnyColumnHeader_SortsTheTrainListAndItsCars()
         ' Reported with the track and car lists: a header tap ended every window (Mono matches a
         ' column's binding name to the query's column with case).
@@ -437,6 +452,22 @@ Public Class TrainTests
     ''' <summary>Taps the train menu's row once the menu is built.</summary>
     Private Sub Pick(ByVal caption As String)
         Answer(Of TrainMenu)(Sub(m) Tap(m.dgvSelect, caption), Function(m) Captions(m.dgvSelect).Contains(caption) AndAlso Not m.tWait.Enabled)
+    End Sub
+
+    ''' <summary>Change Date/Time on the Confirmation with the limit given: the time set as the + and - buttons set it, the day tapped, Accept; the hour taken is kept.</summary>
+    Private Sub ChangeDay(ByVal limit As Integer, ByVal hours As String, ByVal notation As String, ByVal day As Date)
+        Answer(Of Confirmation)(Sub(c)
+                                    NorriBex.My.MySettings.Default.TimeAdjustmentHours = limit.ToString
+                                    c.btnDate.PerformClick()
+                                End Sub)
+        Answer(Of ChangeDateTime)(Sub(d)
+                                      d.txtHours.Text = hours
+                                      d.txtNotation.Text = notation
+                                      d.ctrlCalendar.SetDate(day)
+                                      GetType(MonthCalendar).GetMethod("OnDateSelected", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d.ctrlCalendar, New Object() {New DateRangeEventArgs(day, day)})
+                                      d.btnAccept.PerformClick()
+                                      said.Add(Format(mdConfirmationDateTime, "yyyy-MM-dd HH:00"))
+                                  End Sub)
     End Sub
 
     Private Sub Accept()
