@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Lists the roads of a listroads reply when the user has more than one (login, and Utilities
-''' "Change Road"). Choosing a row sets the road and its name and closes; Back and Menu close with
-''' bCancel set.
+''' "Change Road"). Choosing a row sets the road and its name; choosing, Back and Menu show the
+''' screen it hid again and close (Back and Menu with bCancel set).
 ''' </summary>
 Public Class SelectRoad
 
@@ -30,11 +30,13 @@ Public Class SelectRoad
         My.Settings.roadname = moRoads(e.RowIndex).InnerText.Trim
         My.Settings.Save()
         bCancel = False
+        ShowOwner(Me.Owner)
         Me.Close()
     End Sub
 
     Private Sub BackButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackButton1.Click, MenuButton1.Click
         bCancel = True
+        ShowOwner(Me.Owner)
         Me.Close()
     End Sub
 

@@ -180,13 +180,25 @@ Public Class SessionTests
                                                                 End Function)
         Assert.True(crewRow())
 
+        ' Back, then a road chosen, hand the Utilities menu back as the road list closes, before
+        ' the reply that brought the list is done (under a window manager the list hides the menu).
+        Dim shownAtClose As New List(Of Boolean)
         TapRow(util.dgvmenu, "Change Road")
         Dim choose As SelectRoad = WaitScreen(Of SelectRoad)()
+        AddHandler choose.FormClosed, Sub() shownAtClose.Add(util.Visible)
+        Tap(choose, Sub() choose.BackButton1.PerformClick())
+        Assert.True(WaitFor(Function() shownAtClose.Count = 1 AndAlso Read(util, Function() util.Visible AndAlso util.dgvmenu.Enabled)))
+        Assert.Equal("NRX", NorriBex.My.MySettings.Default.road)
+
+        TapRow(util.dgvmenu, "Change Road")
+        choose = WaitScreen(Of SelectRoad)()
+        AddHandler choose.FormClosed, Sub() shownAtClose.Add(util.Visible)
         Assert.True(Read(choose, Function() choose.MenuButton1.Visible))
         TapCell(choose.dgvSelect, 0, 1)
 
         Assert.True(WaitFor(Function() Scalar("select count(*) from Stations where StationId = 'MILTON'") = "1" AndAlso Scalar(Unacknowledged) = "0" AndAlso
                                        Read(util, Function() util.dgvmenu.Enabled AndAlso util.MenuButton.Enabled)))
+        Assert.Equal({True, True}, shownAtClose)
         Assert.Equal({"SLR", "Southern Lakes Railway"}, {NorriBex.My.MySettings.Default.road, NorriBex.My.MySettings.Default.roadname})
         Assert.Equal("0", Scalar("select count(*) from Stations where StationId = 'ALBANY'"))
         ' SLR tracks no employee ids, so the crew row leaves the menu.
