@@ -165,9 +165,10 @@ Module modAdmin
     Public Sub SetReorderVal(ByRef oDG As DataGridView, ByVal bWhich As Boolean, Optional ByVal iStartCol As Integer = 0)
         ''** This procedure will set column properties for sorting
         With oDG
-            ' Columns before iStartCol keep their sort mode.
+            ' Columns before iStartCol keep their sort mode. A column not bound to the data (the
+            ' "Sel" image) is never sorted: .NET ignores a tap on it, Mono's sort of it throws.
             For iCnt As Integer = iStartCol To .Columns.Count - 1
-                If bWhich Then
+                If bWhich And .Columns(iCnt).IsDataBound Then
                     .Columns(iCnt).SortMode = DataGridViewColumnSortMode.Automatic
                 Else
                     .Columns(iCnt).SortMode = DataGridViewColumnSortMode.NotSortable

@@ -368,15 +368,16 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
-    Public Sub Lists_ATapOnAnyColumnHeader_SortsTheTrackListAndTheCarList()
+    Public Sub Lists_ATapOnAnyColumnHeader_SortsTheTrackListAndTheCarList_AndOnSelLeavesTheTicks()
         ' Reported: a tap on "Track" or "Switch To" ended every window (Mono matches a column's
-        ' binding name to the query's column with case).
+        ' binding name to the query's column with case), and so did one on "Sel" (Mono sorts it).
         [On](Of SelectTrack)(Function(f) TapHeaders(f.UcTracksGridListDG1.dgvSelectTracks, 0) AndAlso Say(Order(f.UcTracksGridListDG1.dgvSelectTracks, 0)) AndAlso TapText(f.UcTracksGridListDG1.dgvSelectTracks, 0, "Y1"))
-        [On](Of SelectCarInventoryDG)(Function(f) TapHeaders(f.UcCarsForInventoryDG1.dgvSelect, 4) AndAlso Say(Order(f.UcCarsForInventoryDG1.dgvSelect)) AndAlso Press(f.BackButton1))
+        [On](Of SelectCarInventoryDG)(Function(f) Tap(f.UcCarsForInventoryDG1.dgvSelect, 1) AndAlso TapHeaders(f.UcCarsForInventoryDG1.dgvSelect, 4) AndAlso
+                                          Say(Order(f.UcCarsForInventoryDG1.dgvSelect) & " " & Marks(f.UcCarsForInventoryDG1.dgvSelect)) AndAlso Press(f.BackButton1))
         [On](Of SelectTrack)(Function(f) Press(f.BackButton1))
         Pick("Unload")
 
-        Assert.Equal({"Y2 Y1 P10", "100234 42017"}, said)
+        Assert.Equal({"Y2 Y1 P10", "100234 42017 1 / 0"}, said)
     End Sub
 
     <Fact>

@@ -26,11 +26,11 @@ Friend Module TestSupport
         Return value
     End Function
 
-    ''' <summary>Taps the header of every shown data column as a finger does, then the given column's twice.</summary>
+    ''' <summary>Taps the header of every shown column as a finger does, then the given column's twice.</summary>
     Friend Function TapHeaders(ByVal grid As DataGridView, ByVal column As Integer) As Boolean
         Dim taps As New List(Of Integer)
         For Each c As DataGridViewColumn In grid.Columns
-            If c.Visible AndAlso c.IsDataBound Then taps.Add(c.Index)
+            If c.Visible Then taps.Add(c.Index)
         Next
         taps.AddRange({column, column})
         For Each c As Integer In taps

@@ -348,13 +348,14 @@ Public Class TrainTests
     End Sub
 
     <Fact>
-    Public Sub Lists_ATapOnAnyColumnHeader_SortsTheTrainListAndItsCars()
+    Public Sub Lists_ATapOnAnyColumnHeader_SortsTheTrainListAndItsCars_AndOnSelLeavesTheTicks()
         ' Reported with the track and car lists: a header tap ended every window (Mono matches a
-        ' column's binding name to the query's column with case).
+        ' column's binding name to the query's column with case), and so did one on "Sel".
         Pick("View Cars in Train")
         Answer(Of ViewCarsTrainDG)(Sub(v)
+                                       Tap(v.UcCarsforTrainDG1.dgvSelect, 1)
                                        TapHeaders(v.UcCarsforTrainDG1.dgvSelect, 4)
-                                       said.Add(Captions(v.UcCarsforTrainDG1.dgvSelect, 4))
+                                       said.Add(Captions(v.UcCarsforTrainDG1.dgvSelect, 4) & " " & Captions(v.UcCarsforTrainDG1.dgvSelect, 12))
                                        v.BackButton1.PerformClick()
                                    End Sub)
         Leave()
@@ -362,7 +363,7 @@ Public Class TrainTests
         TapHeaders(list.dgvSelectTrainBtn, 2)
         said.Add(Captions(list.dgvSelectTrainBtn, 2))
 
-        Assert.Equal({"103002,103001,55210", "Q105,Q104,Q103,Q102,Q101"}, said)
+        Assert.Equal({"103002,103001,55210 ,," & Chr(187), "Q105,Q104,Q103,Q102,Q101"}, said)
     End Sub
 
 #End Region
