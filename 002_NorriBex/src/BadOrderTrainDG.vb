@@ -91,6 +91,8 @@ Public Class BadOrderTrainDG
 
         My.MySettings.Default.NextChildWindow = SelectBadOdrCdsTrainDG
 
+        MultiFormAdjustment(Me)
+
         ' Re-marks cars stored earlier: each id is matched against column 1, and its row gets the
         ' check image and blue marker cell.
         If mclsRCMBFunction.GetDataIDArray().Count > 0 Then
@@ -119,7 +121,7 @@ Public Class BadOrderTrainDG
                             'then we will have to do a work around
                             If j > My.Settings.GridDisplayCount Then
                                 .Rows(j).Selected = True
-                                .FirstDisplayedCell = .Item(0, j)
+                                ScrollGridTo(UcCarsforTrainDG1.dgvSelect, j)
                             End If
                             ' Ends only the row search: a duplicated car id marks its first row,
                             ' and the next id is still looked up.
@@ -131,8 +133,6 @@ Public Class BadOrderTrainDG
             Next i
 
         End If
-
-        MultiFormAdjustment(Me)
 
         'Place red stuff on the form
         RedUNRows(UcCarsforTrainDG1.dgvSelect, "")

@@ -365,7 +365,7 @@ bypassAll:
         btnUndo.Enabled = True : btnApply.Enabled = True
         HandleButtonsMe()
         ' Restores the scroll position worked out by the move, which must be a valid row index.
-        Me.UcCarsTrainReseqDG1.dgvSelect.FirstDisplayedCell = Me.UcCarsTrainReseqDG1.dgvSelect(0, iTopRow)
+        ScrollGridTo(Me.UcCarsTrainReseqDG1.dgvSelect, iTopRow)
         Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
 
@@ -733,7 +733,7 @@ bypassAll1:
         UpdateDataFromArray(sender, e)
         Me.UcCarsTrainReseqDG1.ucDataview = dstDataDisplay
         Me.UcCarsTrainReseqDG1.UCCarsTrainReseqDG_Load(sender, e)
-        Me.UcCarsTrainReseqDG1.dgvSelect.FirstDisplayedCell = Me.UcCarsTrainReseqDG1.dgvSelect(0, 0)
+        ScrollGridTo(Me.UcCarsTrainReseqDG1.dgvSelect, 0)
 
         ' disable buttons as this is the last step allowed without a hit or miss.
         btnUp.Enabled = False : btnDown.Enabled = False : btnFlip.Enabled = False

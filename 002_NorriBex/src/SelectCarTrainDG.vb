@@ -52,6 +52,8 @@ Public Class SelectCarTrainDG
             End Select
         End With
 
+        MultiFormAdjustment(Me)
+
         ' When returning through a trace-and-view flow, cars chosen earlier are marked again by
         ' matching each stored data ID against column 1 of the grid.
         If mclsRCMBFunction.GetTraceandViewCarEventType().Trim() <> "" AndAlso mclsRCMBFunction.GetDataIDArray().Count > 0 Then
@@ -73,7 +75,7 @@ Public Class SelectCarTrainDG
                             ' GridDisplayCount rows.
                             If rowcount > My.Settings.GridDisplayCount Then
                                 .Rows(rowcount).Selected = True
-                                .FirstDisplayedCell = .Item(0, rowcount)
+                                ScrollGridTo(UcCarsforTrainDG1.dgvSelect, rowcount)
                             End If
                             ' Only the first row with a matching ID is marked, so a duplicate ID
                             ' in the grid is never marked twice.
@@ -84,7 +86,6 @@ Public Class SelectCarTrainDG
             Next
         End If
 
-        MultiFormAdjustment(Me)
         With UcCarsforTrainDG1
             RedUNRows(.dgvSelect, "")
         End With

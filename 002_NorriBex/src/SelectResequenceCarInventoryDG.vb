@@ -316,7 +316,7 @@ Public Class SelectResequenceCarInventoryDG
         HandleButtonsMe()
 
         'reseting the toprow
-        UcCarsForInvResequenceDG1.dgvSelect.FirstDisplayedCell = UcCarsForInvResequenceDG1.dgvSelect.Item(0, iTopRow)
+        ScrollGridTo(UcCarsForInvResequenceDG1.dgvSelect, iTopRow)
 
         ShowHideGridBtns_FormLevel(UcCarsForInvResequenceDG1)
 
@@ -707,7 +707,7 @@ Public Class SelectResequenceCarInventoryDG
         UcCarsForInvResequenceDG1.ucDataview = dstDataDisplay
         UcCarsForInvResequenceDG1.ucCarsForInvResequenceDG_Load(sender, e)
 
-        UcCarsForInvResequenceDG1.dgvSelect.FirstDisplayedCell = UcCarsForInvResequenceDG1.dgvSelect.Item(0, 0)
+        ScrollGridTo(UcCarsForInvResequenceDG1.dgvSelect, 0)
 
         btnUP.Enabled = False
         btnDown.Enabled = False

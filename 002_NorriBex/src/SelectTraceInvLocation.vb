@@ -31,14 +31,13 @@ Public Class SelectTraceInvLocation
         With Me.UcCarsForTRACEINVDG1
 
             .ucPanelTitle = mclsRCMBFunction.GetTraceEquipInit().ToString.Trim.ToUpper + " " + mclsRCMBFunction.GetTraceEquipNo().ToString.Trim.ToUpper + " is located on Track " + mclsRCMBFunction.GetFromTrackID().ToString.Trim.ToUpper + " at Station " + mclsRCMBFunction.GetFromStationName().ToString.Trim.ToUpper
-
-            Call FindInitTraced( .dgvSelect,  .ParentHoldingTextBox)
         End With
 
         MultiFormAdjustment(Me)
 
         With Me.UcCarsForTRACEINVDG1
             RedUNRows(.dgvSelect, "")
+            Call FindInitTraced( .dgvSelect,  .ParentHoldingTextBox)
         End With
 
     End Sub
@@ -68,7 +67,7 @@ Public Class SelectTraceInvLocation
         ' not scrolled. With no match, iseq stays 0 and nothing scrolls.
         If iseq > My.Settings.GridDisplayCount Then
             cControl.Rows(iseq).Selected = True
-            cControl.FirstDisplayedCell = cControl.Item(0, iseq)
+            ScrollGridTo(cControl, iseq)
         End If
 
     End Sub

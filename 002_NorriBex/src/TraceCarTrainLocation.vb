@@ -35,6 +35,7 @@ Public Class TraceCarTrainLocation
                 End With
         End Select
 
+        MultiFormAdjustment(Me)
         iIx = 0
         iColIX = CShort(UcCarsforTraceDG1.dgvSelect.Columns.Count - 1)
 
@@ -47,12 +48,11 @@ Public Class TraceCarTrainLocation
                 ' scrolls so the traced car is the first row shown.
                 If iIx > My.Settings.GridDisplayCount Then
                     UcCarsforTraceDG1.dgvSelect.Rows(iIx).Selected = True
-                    UcCarsforTraceDG1.dgvSelect.FirstDisplayedCell = UcCarsforTraceDG1.dgvSelect(0, iIx)
+                    ScrollGridTo(UcCarsforTraceDG1.dgvSelect, iIx)
                 End If
                 Exit For
             End If
         Next
-        MultiFormAdjustment(Me)
         RedUNRows(UcCarsforTraceDG1.dgvSelect, "")
     End Sub
 

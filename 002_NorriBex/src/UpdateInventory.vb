@@ -110,7 +110,7 @@ Public Class UpdateInventory
             ' Scroll only when the row lies past the rows the grid shows at once.
             If iColumns > My.Settings.GridDisplayCount Then
                UcStationMultiSelect1.dgvStations.Rows.Item(iColumns).Selected = True
-               UcStationMultiSelect1.dgvStations.FirstDisplayedCell = UcStationMultiSelect1.dgvStations.Item(0, iColumns)
+               ScrollGridTo(UcStationMultiSelect1.dgvStations, iColumns)
             End If
             Exit For
          End If

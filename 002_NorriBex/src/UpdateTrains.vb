@@ -54,7 +54,7 @@ Public Class UpdateTrains
                     If iRow <= My.Settings.GridDisplayCount Then Exit For
 
                     dgvTrains.Rows(iRow).Selected = True
-                    dgvTrains.FirstDisplayedCell = dgvTrains.Item(0, iRow)
+                    ScrollGridTo(dgvTrains, iRow)
                     Exit For
                 End If
             Next

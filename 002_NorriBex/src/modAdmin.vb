@@ -1151,10 +1151,12 @@ Module modAdmin
     Public Sub ScrollGridTo(ByVal oDG As DataGridView, ByVal iRow As Integer)
         ' Mono only stores FirstDisplayedScrollingRowIndex (the buttons and the grids' Scroll
         ' handlers read it back), so it is given the row that will be shown first; moving the
-        ' current cell scrolls just far enough to show it, so it moves to the first row, then to the
-        ' row that ends the page starting at iRow. The selection it moves is put back.
+        ' current cell scrolls just far enough to show it, so it moves to the last row (a grid not
+        ' yet scrolled adds its horizontal scroll bar then, and shows a row less), to the first row,
+        ' then to the row that ends the page starting at iRow. The selection it moves is put back.
         Dim oRows As DataGridViewSelectedRowCollection = oDG.SelectedRows
         Dim oCells As DataGridViewSelectedCellCollection = oDG.SelectedCells
+        oDG.CurrentCell = oDG.Item(0, oDG.RowCount - 1)
         oDG.FirstDisplayedScrollingRowIndex = Math.Min(iRow, oDG.RowCount - oDG.DisplayedRowCount(False))
         oDG.CurrentCell = oDG.Item(0, 0)
         oDG.CurrentCell = oDG.Item(0, Math.Min(iRow + oDG.DisplayedRowCount(False) - 1, oDG.RowCount - 1))

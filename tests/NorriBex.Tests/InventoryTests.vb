@@ -395,14 +395,14 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
-    Public Sub CarList_ShowsTheTracedCar_AndItsScrollButtonsMoveTheList_KeepingTheTickedAndSelectedRows()
-        ' Reported: with more cars than fit, the list stayed at its first rows (Mono stores
-        ' FirstDisplayedScrollingRowIndex without scrolling).
+    Public Sub TraceAndCarList_ShowTheTracedCar_AndTheScrollButtonsMoveTheList_KeepingTheTickedAndSelectedRows()
+        ' Reported: with more cars than fit, the trace screen and the list stayed at their first
+        ' rows (Mono stores FirstDisplayedScrollingRowIndex and FirstDisplayedCell without scrolling).
         For i As Integer = 1 To 20
             Execute(String.Format("Insert Into Inventory (equipinit, equipnbr, stationid, trackid, tracksequence, loadempty) Values ('TTGX', {0}, 'ALBANY', 'S1', {1}, 'E')", 900000 + i, i))
         Next
-        [On](Of SelectTraceInv)(Function(f) TypeCar(f, "TTGX", "900015"))
-        [On](Of SelectTraceInvLocation)(Function(f) Press(f.btnAction))
+        [On](Of SelectTraceInv)(Function(f) TypeCar(f, "TTGX", "900011"))
+        [On](Of SelectTraceInvLocation)(Function(f) Say(FirstShown(f.UcCarsForTRACEINVDG1.dgvSelect) & " " & Marks(f.UcCarsForTRACEINVDG1.dgvSelect)) AndAlso Press(f.btnAction))
         [On](Of InvTraceMenu)(Function(f) TapText(f.dgvSelect, 0, "Load"))
         [On](Of SelectCarInventoryDG)(Function(f)
                                           Dim uc As ucCarsForInventoryDG = f.UcCarsForInventoryDG1
@@ -420,8 +420,9 @@ Public Class InventoryTests
         LeaveTrace()
         Pick("Trace")
 
-        ' The traced car (row 14) is ticked and in view: the list scrolls no further than row 11.
-        Assert.Equal({"11 14 / 0,14", "0", "9", "11", "2", "14 / 0,14"}, said)
+        ' The traced car (row 10) is ticked and shown first on the trace screen and on the car list;
+        ' the list scrolls no further than row 11.
+        Assert.Equal({"10 10 / 0,10", "10 10 / 0,10", "0", "9", "11", "2", "10 / 0,10"}, said)
     End Sub
 
 #End Region
@@ -575,18 +576,6 @@ Public Class InventoryTests
             GetType(DataGridView).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {e})
         Next
     End Sub
-
-    ''' <summary>The row shown first under the headers.</summary>
-    Private Shared Function FirstShown(ByVal grid As DataGridView) As String
-        Return grid.HitTest(2, grid.ColumnHeadersHeight + 2).RowIndex.ToString
-    End Function
-
-    ''' <summary>The ticked rows (marker in the last column), then the selected ones.</summary>
-    Private Shared Function Marks(ByVal grid As DataGridView) As String
-        Dim rows As IEnumerable(Of DataGridViewRow) = grid.Rows.Cast(Of DataGridViewRow)()
-        Return String.Join(",", rows.Where(Function(r) CStr(r.Cells(grid.ColumnCount - 1).Value) <> "").Select(Function(r) r.Index)) & " / " &
-               String.Join(",", rows.Where(Function(r) r.Selected).Select(Function(r) r.Index))
-    End Function
 
     ''' <summary>The car numbers of the grid (column 4) or another column, in the order shown.</summary>
     Private Shared Function Order(ByVal grid As DataGridView, Optional ByVal column As Integer = 4) As String

@@ -39,4 +39,16 @@ Friend Module TestSupport
         Return True
     End Function
 
+    ''' <summary>The row shown first under the headers.</summary>
+    Friend Function FirstShown(ByVal grid As DataGridView) As String
+        Return grid.HitTest(2, grid.ColumnHeadersHeight + 2).RowIndex.ToString
+    End Function
+
+    ''' <summary>The ticked rows (marker in the last column), then the selected ones.</summary>
+    Friend Function Marks(ByVal grid As DataGridView) As String
+        Dim rows As IEnumerable(Of DataGridViewRow) = grid.Rows.Cast(Of DataGridViewRow)()
+        Return String.Join(",", rows.Where(Function(r) CStr(r.Cells(grid.ColumnCount - 1).Value) <> "").Select(Function(r) r.Index)) & " / " &
+               String.Join(",", rows.Where(Function(r) r.Selected).Select(Function(r) r.Index))
+    End Function
+
 End Module

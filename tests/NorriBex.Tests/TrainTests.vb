@@ -231,7 +231,7 @@ Public Class TrainTests
         Work(1001)
 
         ' Reported: the From track was cleared before the pick-up read it, so nothing moved.
-        Assert.Equal({"Pick Up", "1 Car(s) Picked Up"}, said)
+        Assert.Equal({"0 1 / 0", "Pick Up", "1 Car(s) Picked Up"}, said)
         Assert.Equal("1 GATX 42017,2 NRXU 103001,3 TILX 55210,4 NRXU 103002", Consist(1001))
         Assert.Equal("NRXU 100234 1,NRXU 100577 2", Rows("select equipinit, equipnbr, tracksequence from Inventory where trackid = @p0 order by tracksequence", "Y1"))
         Assert.Equal("ALBANY Y1 PICK", Rows("select FromStation, FromTrack, EventType from FunctionHeader"))
@@ -257,9 +257,18 @@ Public Class TrainTests
 
     <Fact>
     Public Sub N33_TraceACarInAnotherTrain_BadOrdersItThere_AndTheMenuThenBadOrdersItsOwnTrain()
+        ' Q102 gets 20 cars, the traced one 12th.
+        Dim cars As String = String.Empty
+        For i As Integer = 1 To 20
+            cars &= If(i = 12, Detail(i, "CSXT", 140002, "L"), Detail(i, "NRXU", 103100 + i, "E"))
+        Next
+        Call New MobileIO(NorriBex.My.MySettings.Default.DBConn).UpdateTrainDetails("<msg><listtraindetails cntrl='1002'><train cntrl='1002' exists='YES'>" & cars & "</train></listtraindetails></msg>")
         TraceAndAct("CSXT", "140002")
         Answer(Of TrainMenuAction)(Sub(a) Tap(a.dgvSelect, "Bad Order"))
-        Answer(Of BadOrderTrainDG)(Sub(b) b.btnBadHeavy.PerformClick())
+        Answer(Of BadOrderTrainDG)(Sub(b)
+                                       said.Add(FirstShown(b.UcCarsforTrainDG1.dgvSelect) & " " & Marks(b.UcCarsforTrainDG1.dgvSelect))
+                                       b.btnBadHeavy.PerformClick()
+                                   End Sub)
         Answer(Of SelectBadOdrCdsTrainDG)(Sub(s) Tap(s.UcBadOrderCdsTrainDG1.dgvSelect, "WH"))
         Accept()
         Pick("Bad Order")
@@ -272,7 +281,9 @@ Public Class TrainTests
         Leave()
         Work(1001)
 
-        ' Reported: the second message named the traced car's train with the menu's control number.
+        ' Reported: the second message named the traced car's train with the menu's control number;
+        ' the traced car, far down its train, was ticked out of sight on both screens.
+        Assert.Equal({"11 11 / 0,11", "11 11 / 0,11", "1 Car(s) Bad Ordered (Heavy)", "1 Car(s) Bad Ordered (Heavy)"}, said)
         Dim sent As String = Rows("select msgData from MsgQueue order by msgId")
         Assert.Contains("<train id='Q102' cntrl='1002'/> <badorder code='WH' type='heavy'/> <cars> <car init='CSXT' nbr='140002'/>", sent)
         Assert.Contains("<train id='Q101' cntrl='1001'/> <badorder code='AB' type='heavy'/> <cars> <car init='NRXU' nbr='103001'/>", sent)
@@ -424,7 +435,7 @@ Public Class TrainTests
             End Function))
     End Sub
 
-    ''' <summary>Trace on the train menu: the car is looked up and acted on.</summary>
+    ''' <summary>Trace on the train menu: the car is looked up, the rows its list shows first and marks are said, and it is acted on.</summary>
     Private Sub TraceAndAct(ByVal init As String, ByVal nbr As String)
         Pick("Trace")
         Answer(Of TraceCarTrain)(Sub(t)
@@ -432,7 +443,10 @@ Public Class TrainTests
                                      t.txtCarnbr.Text = nbr
                                      t.btnTraceSelCar.PerformClick()
                                  End Sub)
-        Answer(Of TraceCarTrainLocation)(Sub(l) l.btnTraceAction.PerformClick())
+        Answer(Of TraceCarTrainLocation)(Sub(l)
+                                             said.Add(FirstShown(l.UcCarsforTraceDG1.dgvSelect) & " " & Marks(l.UcCarsforTraceDG1.dgvSelect))
+                                             l.btnTraceAction.PerformClick()
+                                         End Sub)
     End Sub
 
     ''' <summary>Taps the train menu's row once the menu is built.</summary>
