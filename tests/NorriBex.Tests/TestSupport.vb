@@ -26,17 +26,29 @@ Friend Module TestSupport
         Return value
     End Function
 
-    ''' <summary>Taps the header of every shown data column as a finger does, then the given column's twice.</summary>
+    ''' <summary>Taps the header of every shown column as a finger does, then the given column's twice.</summary>
     Friend Function TapHeaders(ByVal grid As DataGridView, ByVal column As Integer) As Boolean
         Dim taps As New List(Of Integer)
         For Each c As DataGridViewColumn In grid.Columns
-            If c.Visible AndAlso c.IsDataBound Then taps.Add(c.Index)
+            If c.Visible Then taps.Add(c.Index)
         Next
         taps.AddRange({column, column})
         For Each c As Integer In taps
             GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellMouseEventArgs(c, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
         Next
         Return True
+    End Function
+
+    ''' <summary>The row shown first under the headers.</summary>
+    Friend Function FirstShown(ByVal grid As DataGridView) As String
+        Return grid.HitTest(2, grid.ColumnHeadersHeight + 2).RowIndex.ToString
+    End Function
+
+    ''' <summary>The ticked rows (marker in the last column), then the selected ones.</summary>
+    Friend Function Marks(ByVal grid As DataGridView) As String
+        Dim rows As IEnumerable(Of DataGridViewRow) = grid.Rows.Cast(Of DataGridViewRow)()
+        Return String.Join(",", rows.Where(Function(r) CStr(r.Cells(grid.ColumnCount - 1).Value) <> "").Select(Function(r) r.Index)) & " / " &
+               String.Join(",", rows.Where(Function(r) r.Selected).Select(Function(r) r.Index))
     End Function
 
 End Module
