@@ -512,15 +512,6 @@ Public Class InventoryTests
         End If
     End Sub
 
-    ''' <summary>The open forms made on this thread, oldest first.</summary>
-    Private Shared Function Mine() As List(Of Form)
-        Dim list As New List(Of Form)
-        For Each f As Form In Application.OpenForms
-            If Not f.IsDisposed AndAlso Not f.InvokeRequired AndAlso Not list.Contains(f) Then list.Add(f)
-        Next
-        Return list
-    End Function
-
     ''' <summary>Lets a shown screen finish its window work before the test goes on.</summary>
     Private Shared Sub Settle()
         For i As Integer = 1 To 10

@@ -8,7 +8,6 @@ Friend Module TestSupport
         Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
         Dim db As String = Path.Combine(folder, "RalreRio.sdf")
         File.Copy(Path.Combine(folder, "RalreRio.template.sdf"), db, True)
-        Dim loaded As String = NorriBex.My.MySettings.Default.DBConn
         NorriBex.My.MySettings.Default("DBConn") = "data source = " & db
         Return NorriBex.My.MySettings.Default.DBConn
     End Function
@@ -49,6 +48,22 @@ Friend Module TestSupport
         Dim rows As IEnumerable(Of DataGridViewRow) = grid.Rows.Cast(Of DataGridViewRow)()
         Return String.Join(",", rows.Where(Function(r) CStr(r.Cells(grid.ColumnCount - 1).Value) <> "").Select(Function(r) r.Index)) & " / " &
                String.Join(",", rows.Where(Function(r) r.Selected).Select(Function(r) r.Index))
+    End Function
+
+    ''' <summary>The screens open on the test's thread, oldest first (read again if one opens or closes meanwhile).</summary>
+    Friend Function Mine() As List(Of Form)
+        Dim list As New List(Of Form)
+        For i As Integer = 0 To 20
+            Try
+                list.Clear()
+                For Each f As Form In Application.OpenForms
+                    If Not f.IsDisposed AndAlso Not f.InvokeRequired AndAlso Not list.Contains(f) Then list.Add(f)
+                Next
+                Exit For
+            Catch ex As InvalidOperationException
+            End Try
+        Next
+        Return list
     End Function
 
 End Module

@@ -521,22 +521,6 @@ Public Class TrainTests
         End If
     End Sub
 
-    ''' <summary>The screens open on this thread, oldest first.</summary>
-    Private Shared Function Mine() As List(Of Form)
-        Dim list As New List(Of Form)
-        For i As Integer = 0 To 20
-            Try
-                list.Clear()
-                For Each f As Form In Application.OpenForms
-                    If Not f.IsDisposed AndAlso Not f.InvokeRequired AndAlso Not list.Contains(f) Then list.Add(f)
-                Next
-                Exit For
-            Catch ex As InvalidOperationException
-            End Try
-        Next
-        Return list
-    End Function
-
     Private Shared Function Pump(ByVal done As Func(Of Boolean)) As Boolean
         Dim until As Date = Date.Now.AddSeconds(30)
         Do Until done() OrElse Date.Now > until
