@@ -129,6 +129,8 @@ Public Class ChangeDateTime
             ' (3 PM becomes 15).
             zfDateConfirmation = New DateTime(ctrlCalendar.SelectionStart.Year, ctrlCalendar.SelectionStart.Month, ctrlCalendar.SelectionStart.Day, _
                                                     IIf(txtNotation.Text = "AM", IIf(iHour = 12, "0", iHour), IIf(iHour = 12, "12", iHour + 12)), txtMinutes.Text, 0)
+            ' The clamp works on the 24-hour hour, so it can cross noon or midnight.
+            iHour = zfDateConfirmation.Hour
             ' Using the confirmation's minutes for now makes the difference a whole number of
             ' hours.
             zfDateNow = New DateTime(Date.Now.Year, Date.Now.Month, Date.Now.Day, _
@@ -149,24 +151,10 @@ Public Class ChangeDateTime
                 End If
             End If
 
-            ' After clamping, the hour may fall outside 1 to 12. This folds it back into 12-hour
-            ' display (a fold onto 0 shows 12) and adjusts AM/PM.
-            Select Case iHour
-                Case Is < 0
-                    txtHours.Text = (iHour + 23) Mod 12 + 1
-                    If txtNotation.Text = "PM" Then
-                        txtNotation.Text = "AM"
-                    End If
-                Case Is = 0
-                    txtHours.Text = 12
-                Case Is > 12
-                    txtHours.Text = (iHour - 1) Mod 12 + 1
-                    If txtNotation.Text = "AM" Then
-                        txtNotation.Text = "PM"
-                    End If
-                Case Else
-                    txtHours.Text = iHour
-            End Select
+            ' After clamping, the 24-hour hour is shown back in 12-hour form (0 and 12 show 12) with
+            ' its AM/PM.
+            txtHours.Text = (iHour + 11) Mod 12 + 1
+            txtNotation.Text = IIf(iHour < 12, "AM", "PM")
 
         End If
     End Sub

@@ -1087,9 +1087,8 @@ Public Class Confirmation
         ' continues with the next statement.
         On Error Resume Next
 
-        ' Seeds the shared date/time with today's date and the displayed time; the date currently
-        ' in txtDate is not carried over.
-        mdConfirmationDateTime = CDate(Format(Now, "d") & " " & txtTime.Text)
+        ' Seeds the shared date/time with the displayed date and time.
+        mdConfirmationDateTime = CDate(txtDate.Text & " " & txtTime.Text)
 
         ShowNext(goChangeDateTime, Me)
 

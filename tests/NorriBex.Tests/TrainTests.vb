@@ -360,17 +360,33 @@ Public Class TrainTests
 
     <Fact>
     Public Sub ChangeDateTime_TheDayBeforeOrAfterThatTheCalendarOffers_GivesTheTimeAtTheLimit()
-        ' Limits that make the calendar offer yesterday to a time of 12 AM, then tomorrow to 11 PM.
+        ' A limit of a day: 12 AM yesterday and 11 PM tomorrow are taken to this hour on that day.
         Pick("Depart Train")
-        ChangeDay(Date.Now.Hour + 1, "12", "AM", Date.Today.AddDays(-1))
-        ChangeDay(25 - Date.Now.Hour, "11", "PM", Date.Today.AddDays(1))
+        ChangeDay(24, "12", "AM", Date.Today.AddDays(-1))
+        ChangeDay(24, "11", "PM", Date.Today.AddDays(1))
         Accept()
         Leave()
         Work(1001)
 
-        Dim tomorrow As String = Format(Date.Today.AddDays(1), "yyyy-MM-dd 01:00")
-        Assert.Equal({Format(Date.Today.AddDays(-1), "yyyy-MM-dd 23:00"), tomorrow, "Train Departed"}, said)
+        Dim tomorrow As String = Format(Date.Now.AddDays(1), "yyyy-MM-dd HH:00")
+        Assert.Equal({Format(Date.Now.AddDays(-1), "yyyy-MM-dd HH:00"), tomorrow, "Train Departed"}, said)
         Assert.Equal(tomorrow, Format(CDate(Rows("select EventDateTime from FunctionHeader")), "yyyy-MM-dd HH:00"))
+    End Sub
+
+    <Fact>
+    Public Sub ChangeDateTime_AMPMPastTheLimit_GivesTheTimeAtTheLimit_AndReopeningKeepsTheDay()
+        ' Limits that put yesterday's noon, then yesterday's 6 AM, at the limit: 4 PM and 12 PM
+        ' flipped to AM cross it.
+        Pick("Depart Train")
+        ChangeDay(Date.Now.Hour + 12, "4", "PM", Date.Today.AddDays(-1), True)
+        ChangeDay(Date.Now.Hour + 18, "12", "PM", Date.Today.AddDays(-1), True)
+        Accept()
+        Leave()
+        Work(1001)
+
+        Dim yesterday As Date = Date.Today.AddDays(-1)
+        Assert.Equal({Format(Date.Today, "yyyy-MM-dd"), Format(yesterday, "yyyy-MM-dd 12:00"), Format(yesterday, "yyyy-MM-dd"), Format(yesterday, "yyyy-MM-dd 06:00"), "Train Departed"}, said)
+        Assert.Equal(Format(yesterday, "yyyy-MM-dd 06:00"), Format(CDate(Rows("select EventDateTime from FunctionHeader")), "yyyy-MM-dd HH:00"))
     End Sub
 
     <Fact>
@@ -469,17 +485,19 @@ Public Class TrainTests
         Answer(Of TrainMenu)(Sub(m) Tap(m.dgvSelect, caption), Function(m) Captions(m.dgvSelect).Contains(caption) AndAlso Not m.tWait.Enabled)
     End Sub
 
-    ''' <summary>Change Date/Time on the Confirmation with the limit given: the time set as the + and - buttons set it, the day tapped, Accept; the hour taken is kept.</summary>
-    Private Sub ChangeDay(ByVal limit As Integer, ByVal hours As String, ByVal notation As String, ByVal day As Date)
+    ''' <summary>Change Date/Time on the Confirmation with the limit given: the time set as the + and - buttons set it, the day tapped, AM/PM if flip, Accept; the hour taken is kept (and with flip, the day it opened on first).</summary>
+    Private Sub ChangeDay(ByVal limit As Integer, ByVal hours As String, ByVal notation As String, ByVal day As Date, Optional ByVal flip As Boolean = False)
         Answer(Of Confirmation)(Sub(c)
                                     NorriBex.My.MySettings.Default.TimeAdjustmentHours = limit.ToString
                                     c.btnDate.PerformClick()
                                 End Sub)
         Answer(Of ChangeDateTime)(Sub(d)
+                                      If flip Then said.Add(Format(d.ctrlCalendar.SelectionStart, "yyyy-MM-dd"))
                                       d.txtHours.Text = hours
                                       d.txtNotation.Text = notation
                                       d.ctrlCalendar.SetDate(day)
                                       GetType(MonthCalendar).GetMethod("OnDateSelected", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d.ctrlCalendar, New Object() {New DateRangeEventArgs(day, day)})
+                                      If flip Then d.btnAMPMPlus.PerformClick()
                                       d.btnAccept.PerformClick()
                                       said.Add(Format(mdConfirmationDateTime, "yyyy-MM-dd HH:00"))
                                   End Sub)
