@@ -53,6 +53,9 @@ Public Class InvTraceMenu
         ' The car screen marks the traced cars again from the ID array (FindTraced), so its
         ' ordered list starts empty.
         EndUseOrderedListArrayINV()
+        ' A bad-order or charge code chosen in the task before is not kept for the next.
+        mclsRCMBFunction.SetBadOrderCd("")
+        mclsRCMBFunction.SetBadOrderCode("")
         Select Case dgvSelect(0, iRow).Value.ToString.Trim
             Case "Move"
                 SetTaskMenuVars("CARS", My.Settings.AppName + " Move Cars", "MOVEINV", "Move")

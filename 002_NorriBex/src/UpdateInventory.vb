@@ -106,7 +106,7 @@ Public Class UpdateInventory
             ' This marker is what the update loop reads as checked.
             UcStationMultiSelect1.dgvStations.Item(lastColumn, iColumns).Value = Chr(187)
             'determine if the row is scrollable display
-            txtSelCount.Text = "1"
+            UcStationMultiSelect1.ParentHoldingTextBox.Text = "1"
             ' Scroll only when the row lies past the rows the grid shows at once.
             If iColumns > My.Settings.GridDisplayCount Then
                UcStationMultiSelect1.dgvStations.Rows.Item(iColumns).Selected = True

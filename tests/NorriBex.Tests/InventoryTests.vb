@@ -76,11 +76,13 @@ Public Class InventoryTests
         form.Show()
         Dim grid As DataGridView = form.UcStationGrid.dgvSelectStation
         [On](Of frmGenericMsgBox)(Function(f) Say(f.txtMsg.Text) AndAlso Press(f.btnLoad))
-        [On](Of UpdateInventory)(Function(f) Say(f.CountCheckedButton1.Text) AndAlso Press(f.BackButton1))
+        [On](Of UpdateInventory)(Function(f) Say(f.CountCheckedButton1.Text) AndAlso TapText(f.UcStationMultiSelect1.dgvStations, 1, "ALBANY") AndAlso
+                                          Say(f.CountCheckedButton1.Text) AndAlso Press(f.BackButton1))
         Run(Sub() TapText(grid, 0, "ALBANY"))
         Assert.Equal("Inventory for station ALBANY is missing or more than 8 hours old. Select Update Inventory to refresh the current inventory", said(0))
-        ' The update screen comes up with the stale station already chosen.
-        Assert.Equal("Update 1 Selected Station(s)", said(1))
+        ' The update screen comes up with the stale station already chosen, and counted: a tap
+        ' leaves none.
+        Assert.Equal({"Update 1 Selected Station(s)", "Select Station(s) to Update"}, said.GetRange(1, 2))
 
         said.Clear()
         ' As the screen's Activated handler sets it, the station opens the inventory menu next.
@@ -365,6 +367,29 @@ Public Class InventoryTests
         Pick("Trace")
 
         Assert.Equal({"Unable to locate car XXXX 1", "Acme Plastics", "0"}, said)
+    End Sub
+
+    <Fact>
+    Public Sub Trace_ATaskAfterACharge_ShowsNoCodeOnItsConfirmation()
+        ' Reported: the trace menu kept the code of the task before for the next one.
+        [On](Of SelectTraceInv)(Function(f) TypeCar(f, "GATX", "42017"))
+        [On](Of SelectTraceInvLocation)(Function(f) Press(f.btnAction))
+        [On](Of InvTraceMenu)(Function(f) TapText(f.dgvSelect, 0, "Charge"))
+        [On](Of SelectBadOrderInvDG)(Function(f) Press(f.CountCheckedButton1))
+        [On](Of SelectBadOrderCodesInv)(Function(f) TapText(f.UcBadOrderCdsTrainDG1.dgvSelect, 0, "DEM"))
+        [On](Of Confirmation)(Function(f) Say(f.txtBadOrderCd.Visible & " " & f.txtBadOrderCd.Text) AndAlso Press(f.btnAccept))
+        Answer()
+        [On](Of InvTraceMenu)(Function(f) TapText(f.dgvSelect, 0, "Constructive Placement"))
+        [On](Of ConstructivePlacementInventoryDG)(Function(f) Press(f.CountCheckedButton1))
+        [On](Of Confirmation)(Function(f) Say(f.txtBadOrderCd.Visible & " " & f.txtBadOrderCd.Text) AndAlso Press(f.btnAccept))
+        Answer()
+        [On](Of InvTraceMenu)(Function(f) Press(f.BackButton1))
+        [On](Of SelectTraceInvLocation)(Function(f) Press(f.BackButton1))
+        LeaveTrace()
+        Pick("Trace")
+
+        Assert.Equal({"True DEM - Demurrage", "1 Car(s) Charged", "False ", "1 Car(s) Constructive Placement"}, said)
+        Assert.Equal("CHRG DEM|PCON ", Rows("select EventType, BadOrderCode from FunctionHeader order by FunctionId"))
     End Sub
 
     <Fact>
