@@ -92,7 +92,13 @@ Public Class SelectStationPARENTDG
                     UcStationGrid.dgvSelectStation.DataSource = .GetStationsES
                     Cursor.Current = Cursors.WaitCursor
                 Else
-                    UcStationGrid.dgvSelectStation.DataSource = .GetStations
+                    ' GetStations spells its names unlike the grid's own list, and Mono sorts by the
+                    ' name as the data spells it.
+                    Dim dtStations As DataTable = .GetStations
+                    For Each oColumn As DataGridViewColumn In UcStationGrid.dgvSelectStation.Columns
+                        If dtStations.Columns.Contains(oColumn.DataPropertyName) Then oColumn.DataPropertyName = dtStations.Columns(oColumn.DataPropertyName).ColumnName
+                    Next
+                    UcStationGrid.dgvSelectStation.DataSource = dtStations
                     Cursor.Current = Cursors.Default
 
                 End If

@@ -406,6 +406,20 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub StationList_OnceTheInventoryIsLoaded_SortsOnAHeaderTap()
+        ' Reported: after "Load Inventory" the list shows GetStations, which spells its names unlike
+        ' the grid's own list, and a header tap ended every window (Mono sorts by the exact name).
+        Dim form As New SelectStationPARENTDG
+        form.Show()
+        Settle()
+        form.EnableMe(True)
+        Dim grid As DataGridView = form.UcStationGrid.dgvSelectStation
+        TapHeaders(grid, 0)
+
+        Assert.Equal("BOSTON ALBANY", Order(grid, 0))
+    End Sub
+
+    <Fact>
     Public Sub InvMenu_ATappedRow_AnswersAgainAfterBack()
         ' Reported: Mono began an edit in a tapped row that was already current, and after Back the
         ' next tap only placed a caret in it.
