@@ -35,6 +35,8 @@ Public Class ChangeDateTime
 
         ' SetDate must come after MinDate and MaxDate are set. The designer's fixed range could
         ' otherwise reject the date.
+        ' A day chosen earlier that has since left the range gives way to today.
+        If mdConfirmationDateTime.Date < ctrlCalendar.MinDate OrElse mdConfirmationDateTime.Date > ctrlCalendar.MaxDate Then mdConfirmationDateTime = Now.Date + mdConfirmationDateTime.TimeOfDay
         ctrlCalendar.SetDate(Format(mdConfirmationDateTime, "M/dd/yyyy"))
 
         MultiFormAdjustment(Me)

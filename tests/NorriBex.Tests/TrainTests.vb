@@ -360,16 +360,17 @@ Public Class TrainTests
 
     <Fact>
     Public Sub ChangeDateTime_TheDayBeforeOrAfterThatTheCalendarOffers_GivesTheTimeAtTheLimit()
-        ' A limit of a day: 12 AM yesterday and 11 PM tomorrow are taken to this hour on that day.
+        ' Limits that make the calendar offer yesterday to a time of 12 AM, then tomorrow to 11 PM
+        ' (from 1 PM on, the day kept from the first has left the range of the second).
         Pick("Depart Train")
-        ChangeDay(24, "12", "AM", Date.Today.AddDays(-1))
-        ChangeDay(24, "11", "PM", Date.Today.AddDays(1))
+        ChangeDay(Date.Now.Hour + 1, "12", "AM", Date.Today.AddDays(-1))
+        ChangeDay(25 - Date.Now.Hour, "11", "PM", Date.Today.AddDays(1))
         Accept()
         Leave()
         Work(1001)
 
-        Dim tomorrow As String = Format(Date.Now.AddDays(1), "yyyy-MM-dd HH:00")
-        Assert.Equal({Format(Date.Now.AddDays(-1), "yyyy-MM-dd HH:00"), tomorrow, "Train Departed"}, said)
+        Dim tomorrow As String = Format(Date.Today.AddDays(1), "yyyy-MM-dd 01:00")
+        Assert.Equal({Format(Date.Today.AddDays(-1), "yyyy-MM-dd 23:00"), tomorrow, "Train Departed"}, said)
         Assert.Equal(tomorrow, Format(CDate(Rows("select EventDateTime from FunctionHeader")), "yyyy-MM-dd HH:00"))
     End Sub
 
