@@ -317,8 +317,6 @@ Public Class InventoryTests
         [On](Of SelectBadOrderInvDG)(Function(f) Say(f.txtSelCount.Text) AndAlso Press(f.btnBadHeavy))
         [On](Of SelectBadOrderCodesInv)(Function(f) TapText(f.UcBadOrderCdsTrainDG1.dgvSelect, 0, "AB"))
         Confirm()
-        [On](Of InvTraceMenu)(Function(f) Press(f.BackButton1))
-        [On](Of SelectTraceInvLocation)(Function(f) Press(f.BackButton1))
         LeaveTrace()
         Pick("Trace")
 
@@ -361,8 +359,6 @@ Public Class InventoryTests
         ' Both traced cars are loaded, so Load lists none of them.
         [On](Of InvTraceMenu)(Function(f) TapText(f.dgvSelect, 0, "Load"))
         [On](Of SelectCarInventoryDG)(Function(f) Say(f.UcCarsForInventoryDG1.dgvSelect.RowCount.ToString) AndAlso Press(f.BackButton1))
-        [On](Of InvTraceMenu)(Function(f) Press(f.BackButton1))
-        [On](Of SelectTraceInvLocation)(Function(f) Press(f.BackButton1))
         LeaveTrace()
         Pick("Trace")
 
@@ -383,8 +379,6 @@ Public Class InventoryTests
         [On](Of ConstructivePlacementInventoryDG)(Function(f) Press(f.CountCheckedButton1))
         [On](Of Confirmation)(Function(f) Say(f.txtBadOrderCd.Visible & " " & f.txtBadOrderCd.Text) AndAlso Press(f.btnAccept))
         Answer()
-        [On](Of InvTraceMenu)(Function(f) Press(f.BackButton1))
-        [On](Of SelectTraceInvLocation)(Function(f) Press(f.BackButton1))
         LeaveTrace()
         Pick("Trace")
 
@@ -454,8 +448,6 @@ Public Class InventoryTests
                                           Say(Marks(uc.dgvSelect))
                                           Return Press(f.BackButton1)
                                       End Function)
-        [On](Of InvTraceMenu)(Function(f) Press(f.BackButton1))
-        [On](Of SelectTraceInvLocation)(Function(f) Press(f.BackButton1))
         LeaveTrace()
         Pick("Trace")
 
@@ -481,8 +473,10 @@ Public Class InventoryTests
         [On](Of SelectTrack)(Function(f) TapText(f.UcTracksGridListDG1.dgvSelectTracks, 0, id))
     End Sub
 
-    ''' <summary>Back on the trace screen, which leaves to the menu its Activated handler names.</summary>
+    ''' <summary>Back on the trace menu and the trace location, then on the trace screen, which leaves to the menu its Activated handler names.</summary>
     Private Sub LeaveTrace()
+        [On](Of InvTraceMenu)(Function(f) Press(f.BackButton1))
+        [On](Of SelectTraceInvLocation)(Function(f) Press(f.BackButton1))
         [On](Of SelectTraceInv)(Function(f)
                                     NorriBex.My.MySettings.Default.ParentMenu = "InvMenu"
                                     Return Press(f.BackButton1)

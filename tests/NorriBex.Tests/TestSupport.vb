@@ -50,20 +50,9 @@ Friend Module TestSupport
                String.Join(",", rows.Where(Function(r) r.Selected).Select(Function(r) r.Index))
     End Function
 
-    ''' <summary>The screens open on the test's thread, oldest first (read again if one opens or closes meanwhile).</summary>
+    ''' <summary>The screens open on the test's thread, oldest first.</summary>
     Friend Function Mine() As List(Of Form)
-        Dim list As New List(Of Form)
-        For i As Integer = 0 To 20
-            Try
-                list.Clear()
-                For Each f As Form In Application.OpenForms
-                    If Not f.IsDisposed AndAlso Not f.InvokeRequired AndAlso Not list.Contains(f) Then list.Add(f)
-                Next
-                Exit For
-            Catch ex As InvalidOperationException
-            End Try
-        Next
-        Return list
+        Return Screens().FindAll(Function(f) Not f.InvokeRequired)
     End Function
 
 End Module
