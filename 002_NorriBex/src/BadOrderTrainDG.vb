@@ -57,6 +57,7 @@ Public Class BadOrderTrainDG
             End With
 
         Catch ex As Exception
+            If Not Me.IsDisposed Then MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         Finally
             ds = Nothing
             mio = Nothing
