@@ -32,7 +32,7 @@ Public Class CheckAllButtonDG
                 Exit For
             End If
         Next
-        If Not IsNothing(FOOT) Then
+        If Not IsNothing(FOOT) AndAlso Not IsNothing(dgv) Then
             lColRowCountCol = 0
             For lRow = 0 To dgv.RowCount - 1
                 ' Only the last column is visited; it holds the pick mark.
@@ -61,12 +61,17 @@ Public Class CheckAllButtonDG
                                 dgv.Item(lColRowCountCol, lRow).Value = My.Resources.CheckSmall
                                 ' Appends one record: with 3 elements, GetLength(0) gives 3 and
                                 ' ReDim (3) makes 4, so the new record goes at index 3.
-                                If Not IsNothing(maOrderedArray) Then lOAElementCount = maOrderedArray.GetLength(lOrderIdx)
-                                ReDim Preserve maOrderedArray(lOAElementCount)
-                                ' Column 1 holds the record ID and the second-to-last column holds
-                                ' the description.
-                                maOrderedArray(lOAElementCount).iRecordID = CInt(dgv.Item(1, lRow).Value.ToString)
-                                maOrderedArray(lOAElementCount).sDescription = dgv.Item(dgv.Columns.Count - 2, lRow).Value.ToString
+                                Dim lRecordID As Integer = 0
+                                Dim bIDValid As Boolean = False
+                                bIDValid = Integer.TryParse(Convert.ToString(dgv.Item(1, lRow).Value), lRecordID)
+                                If bIDValid Then
+                                    If Not IsNothing(maOrderedArray) Then lOAElementCount = maOrderedArray.GetLength(lOrderIdx)
+                                    ReDim Preserve maOrderedArray(lOAElementCount)
+                                    ' Column 1 holds the record ID and the second-to-last column holds
+                                    ' the description.
+                                    maOrderedArray(lOAElementCount).iRecordID = lRecordID
+                                    maOrderedArray(lOAElementCount).sDescription = dgv.Item(dgv.Columns.Count - 2, lRow).Value.ToString
+                                End If
                         End Select
                         'Write to dgv total rowcount to FOOT value
                     End If
