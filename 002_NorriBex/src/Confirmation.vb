@@ -706,6 +706,7 @@ Public Class Confirmation
                     ' staDataID holds the current train sequences in their new order. The car now
                     ' at staDataID(iy) gets position iy + 1.
                     .CommandText = "Update traindetail set trainsequence = @newSeq where headerid = " & trainheaderid & " and trainsequence = @trainSeq"
+                    .Parameters.Clear()
                     lSqlParamater = New SqlCeParameter("@newSeq", SqlDbType.Int)
                     .Parameters.Add(lSqlParamater)
                     lSqlParamater = New SqlCeParameter("@trainSeq", SqlDbType.Int)
@@ -722,9 +723,9 @@ Public Class Confirmation
                     Next
 
                     ' The shift back subtracts the offset from every row of the train, so every
-                    ' car of the train must have been lifted in the loop above. It runs only when
-                    ' the group holds two or more entries.
-                    If maRCMBDataHold(iCountx).staDataID.GetUpperBound(0) > 0 Then
+                    ' car of the train must have been lifted in the loop above. It runs whenever
+                    ' the group holds at least one entry.
+                    If maRCMBDataHold(iCountx).staDataID.GetUpperBound(0) >= 0 Then
                         .CommandText = "Update traindetail set trainsequence = trainsequence - " & liMaxTrainSeq & " where headerid = " & trainheaderid
                         .ExecuteNonQuery()
                     End If
@@ -734,7 +735,7 @@ Public Class Confirmation
             Return True
 
         Catch ex As Exception
-            tSqlTran.Rollback()
+            If tSqlTran IsNot Nothing Then tSqlTran.Rollback()
             Return False
 
         Finally
@@ -797,7 +798,7 @@ Public Class Confirmation
             tSqlTran.Commit()
             Return True
         Catch ex As Exception
-            tSqlTran.Rollback()
+            If tSqlTran IsNot Nothing Then tSqlTran.Rollback()
             Return False
         Finally
             lSqlParamater = Nothing
@@ -959,7 +960,7 @@ Public Class Confirmation
                 ResequenceFinal(mlcmd)
                 mltran.Commit()
             Catch ex As Exception
-                mltran.Rollback()
+                If mltran IsNot Nothing Then mltran.Rollback()
                 mltran = Nothing
                 mlcmd = Nothing
 
@@ -971,7 +972,7 @@ Public Class Confirmation
             Finally
                 mltran = Nothing
                 mlcmd = Nothing
-                mlconn.Close()
+                If mlconn IsNot Nothing Then mlconn.Close()
                 mlconn = Nothing
             End Try
         Next
@@ -1031,11 +1032,11 @@ Public Class Confirmation
             ltran.Commit()
             Return True
         Catch ex As Exception
-            ltran.Rollback()
+            If ltran IsNot Nothing Then ltran.Rollback()
         Finally
             lcmd.Dispose()
             lcmd = Nothing
-            ltran.Dispose()
+            If ltran IsNot Nothing Then ltran.Dispose()
             ltran = Nothing
             lcon.Close()
             lcon.Dispose()

@@ -111,6 +111,10 @@ Namespace System.Data.SqlServerCe
             Return p
         End Function
 
+        Public Sub Clear()
+            items.Clear()
+        End Sub
+
         Default Public ReadOnly Property Item(ByVal index As Integer) As SqlCeParameter
             Get
                 Return items(index)
