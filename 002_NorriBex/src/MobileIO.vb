@@ -244,10 +244,10 @@ Public Class MobileIO
             strsql = "Select th.headerid,th.traincontrolNbr, " &
                      "(ltrim(rtrim(th.trainid))) as trainid,  " &
                      " case th.activepending when 'P' then 'PENDING ' else " &
-                     " case th.arrivedeparted " &
+                     " case isnull(th.arrivedeparted, '') " &
                      " when 'A' then 'ARRIVED ' when 'D' then 'DEPARTED' " &
                      " when null then space(8)  when '' then space(8) end  end as status, " &
-                     " case ltrim(rtrim(th.location))  when null then ''" &
+                     " case isnull(ltrim(rtrim(th.location)), '')  when null then ''" &
                      " when '' then '' else ltrim(rtrim(th.location)) end " &
                      "as Location, " &
                      " Count(isnull(td.trainsequence,0)) as TotalLE," &
@@ -266,10 +266,10 @@ Public Class MobileIO
                      "Select th.headerid,th.traincontrolNbr, " &
                      "(ltrim(rtrim(th.trainid))) as trainid,  " &
                       " case th.activepending when 'P' then 'PENDING ' else " &
-                      " case th.arrivedeparted when 'A' then 'ARRIVED ' " &
+                      " case isnull(th.arrivedeparted, '') when 'A' then 'ARRIVED ' " &
                       " when 'D' then 'DEPARTED' " &
                      " when null then space(8) when '' then space(8) end  end as status, " &
-                    "  case ltrim(rtrim(th.location)) when null then ''" &
+                    "  case isnull(ltrim(rtrim(th.location)), '') when null then ''" &
                     " when '' then '' else ltrim(rtrim(th.location)) end  as Location, " &
                           " 0 as TotalLE,0 as TotalLoad,0 as TotalEmpty,0 as TotalOperating,0 as length,0 as weight  " &
                           " from  trainheader th where th.headerid not" &
@@ -309,10 +309,10 @@ Public Class MobileIO
             ' Lists every header, whatever its lastupdate, with mixed-case status texts padded to
             ' 8 characters.
             sqlComm.CommandText = "select headerid, TrainControlNbr, (ltrim(rtrim(trainid))) as trainID," &
-                                  "case activepending when 'P' then 'Pending ' else case arrivedeparted " &
+                                  "case activepending when 'P' then 'Pending ' else case isnull(arrivedeparted, '') " &
                                   "when 'A'  then 'Arrived ' when 'D' then 'Departed' when null then space(8)" &
                                   " when '' then space(8) end  end as status," &
-                                  " case ltrim(rtrim(location)) when null then '' when '' then '' else ltrim(rtrim(location)) end as Location, lastupdate, '' as checked " &
+                                  " case isnull(ltrim(rtrim(location)), '') when null then '' when '' then '' else ltrim(rtrim(location)) end as Location, lastupdate, '' as checked " &
                                   " from trainheader order by headerid, traincontrolNbr"
             dsData = New DataSet
             sqlAdptr = New SqlCeDataAdapter(sqlComm)
@@ -733,8 +733,8 @@ Public Class MobileIO
     End Function
 
     ''' <summary>
-    ''' The connection is opened and left open because the returned reader reads through it. Returns
-    ''' Nothing when the connection string is blank or the query fails.
+    ''' The connection is opened for the returned reader to read through, and closing the reader
+    ''' closes it. Returns Nothing when the connection string is blank or the query fails.
     ''' </summary>
     Public Function GetGenericDataReader(sSQL As String) As SqlCeDataReader
         Dim sqlConnect As SqlCeConnection = Nothing
@@ -746,8 +746,9 @@ Public Class MobileIO
             sqlConnect.Open()
             sqlComm.Connection = sqlConnect
             sqlComm.CommandText = sSQL
-            Return sqlComm.ExecuteReader
+            Return sqlComm.ExecuteReader(CommandBehavior.CloseConnection)
         Catch
+            If Not sqlConnect Is Nothing Then sqlConnect.Close()
             Return Nothing
         End Try
     End Function
@@ -804,12 +805,12 @@ Public Class MobileIO
             sqlTrans.Commit()
             Return True
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
             Return False
         Finally
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -874,7 +875,7 @@ Public Class MobileIO
             If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
         Finally
             If Not sqlTrans Is Nothing Then
-                sqlTrans.Dispose()
+                If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
                 sqlTrans = Nothing
             End If
 
@@ -998,13 +999,13 @@ Public Class MobileIO
 
             sqlTrans.Commit()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
         Finally
             sqlUpdtRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -1061,13 +1062,13 @@ Public Class MobileIO
 
             sqlTrans.Commit()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
         Finally
             sqlUpdtRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -1127,13 +1128,13 @@ Public Class MobileIO
 
             sqlTrans.Commit()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
         Finally
             sqlUpdtRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -1241,7 +1242,7 @@ Public Class MobileIO
                     If String.IsNullOrEmpty(dtmMovementDate) Then
                         sqlUpdtRec.SetValue(23, DBNull.Value)
                     Else
-                        sqlUpdtRec.SetDateTime(23, CDate(String.Format("{0}/{1}/{2} {3}:{4}", dtmMovementDate.Substring(4, 2), dtmMovementDate.Substring(6, 2), dtmMovementDate.Substring(0, 4), dtmMovementTime.Substring(0, 2), dtmMovementTime.Substring(2, 2))))
+                        sqlUpdtRec.SetDateTime(23, Date.Parse(String.Format("{0}/{1}/{2} {3}:{4}", dtmMovementDate.Substring(4, 2), dtmMovementDate.Substring(6, 2), dtmMovementDate.Substring(0, 4), dtmMovementTime.Substring(0, 2), dtmMovementTime.Substring(2, 2)), System.Globalization.CultureInfo.InvariantCulture))
                     End If
                     sqlUpdtRec.SetString(24, strCarData.Substring(124, 40).Trim)
                     sqlUpdtRec.SetString(25, strCarData.Substring(164, 60).Trim)
@@ -1267,13 +1268,13 @@ Public Class MobileIO
 
             sqlTrans.Commit()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
         Finally
             sqlUpdtRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -1348,13 +1349,13 @@ Public Class MobileIO
 
             sqlTrans.Commit()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
         Finally
             sqlUpdtRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -1491,13 +1492,13 @@ Public Class MobileIO
 
             sqlTrans.Commit()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
         Finally
             sqlUpdtRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -1713,14 +1714,14 @@ Public Class MobileIO
 
             Return String.Empty
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
             Return ex.Message
         Finally
             sqlUpdatableRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -1916,14 +1917,14 @@ Public Class MobileIO
 
             Return String.Empty
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
             Return ex.Message
         Finally
             sqlUpdatableRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -2076,7 +2077,7 @@ Public Class MobileIO
             sqlTrans.Commit()
             Return String.Empty
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
             Return ex.Message
         Finally
             sqlUpdatableRec = Nothing
@@ -2084,7 +2085,7 @@ Public Class MobileIO
 
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -2598,7 +2599,7 @@ Public Class MobileIO
         Dim strValue As String = String.Empty
         CheckInventory = True
         ReturnSingleValue(strSQL, strValue)
-        If CInt(strValue) = 0 Then CheckInventory = False
+        If Not String.IsNullOrEmpty(strValue) AndAlso CInt(strValue) = 0 Then CheckInventory = False
     End Function
 
     ''' <summary>
@@ -2671,13 +2672,13 @@ Public Class MobileIO
 
             sqlTrans.Commit()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
         Finally
             sqlUpdtRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -2764,13 +2765,13 @@ Public Class MobileIO
 
             sqlTrans.Commit()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
         Finally
             sqlUpdtRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -2859,13 +2860,13 @@ Public Class MobileIO
 
             sqlTrans.Commit()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
         Finally
             sqlUpdtRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -2971,13 +2972,13 @@ Public Class MobileIO
 
             sqlTrans.Commit()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
         Finally
             sqlUpdtRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()
@@ -3036,13 +3037,13 @@ Public Class MobileIO
 
             sqlTrans.Commit()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If Not sqlTrans Is Nothing Then sqlTrans.Rollback()
         Finally
             sqlUpdtRec = Nothing
             sqlResults = Nothing
             sqlComm.Dispose()
             sqlComm = Nothing
-            sqlTrans.Dispose()
+            If Not sqlTrans Is Nothing Then sqlTrans.Dispose()
             sqlTrans = Nothing
             sqlConnect.Close()
             sqlConnect.Dispose()

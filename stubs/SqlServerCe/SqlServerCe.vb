@@ -185,6 +185,10 @@ Namespace System.Data.SqlServerCe
             Return New SqlCeDataReader(Sync().ExecuteReader())
         End Function
 
+        Public Function ExecuteReader(ByVal behavior As CommandBehavior) As SqlCeDataReader
+            Return New SqlCeDataReader(Sync().ExecuteReader(behavior))
+        End Function
+
         Public Function ExecuteResultSet(ByVal options As ResultSetOptions) As SqlCeResultSet
             Return New SqlCeResultSet(Me)
         End Function

@@ -37,4 +37,18 @@ Public Class LocalDatabaseTests
         Assert.Equal("1", Scalar("select count(*) from Stations where LastUpdate is not null and InventoryLastUpdate is null"))
     End Sub
 
+    <Fact>
+    Public Sub InventoryRefresh_OnADayFirstDevice_StoresTheCarsWithTheirInterchangeTime()
+        Dim io As New MobileIO(FreshDatabase())
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            io.UpdateInventory("<msg><listinventory road='NRX' stations='ALBANY'><station id='ALBANY'><inv>" &
+                               InventoryRecord("NRXU", 100234, "Y1", 1, "L").Remove(112, 12).Insert(112, "202612171430") & "</inv></station></listinventory></msg>", "ALBANY")
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal(New Date(2026, 12, 17, 14, 30, 0), io.GetGenericDataSet("select icdatetime from Inventory").Tables(0).Rows(0)(0))
+    End Sub
+
 End Class
