@@ -70,8 +70,8 @@ Public Class PlaceCarsTrainDG
 
 
     Private Sub txtSelCount_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSelCount.TextChanged
-        ' A failing statement is skipped and the next one runs, so the confirmation step still
-        ' opens even if reading a cell fails.
+        ' A failing statement is skipped and the next one runs. While the chosen row's cells are
+        ' read, a failure instead ends the handler before the confirmation step opens.
         On Error Resume Next
         ' txtSelCount is the control's ucParentHoldingTextBox, so the control writes the selection
         ' count here. "0" means nothing is picked, and any other count opens the confirmation
@@ -87,9 +87,10 @@ Public Class PlaceCarsTrainDG
             Dim i As Integer
             Dim currentRow As DataGridViewRow
 
+            On Error GoTo SkipConfirmation
             For i = 0 To UcCarsforTrainDG1.dgvSelect.Rows.Count - 1
                 currentRow = UcCarsforTrainDG1.dgvSelect.Rows.Item(i)
-                If currentRow.Cells(j).Value.ToString <> "" Then
+                If currentRow.Cells(j).Value IsNot Nothing AndAlso currentRow.Cells(j).Value.ToString <> "" Then
                     selectedcar = CInt(currentRow.Cells.Item(1).Value.ToString)
                     desc = currentRow.Cells.Item(3).Value.ToString.Trim & " " & currentRow.Cells.Item(4).Value.ToString.Trim
                     mclsRCMBFunction.SetAftercarinit(currentRow.Cells.Item(3).Value.ToString.Trim)
@@ -98,6 +99,7 @@ Public Class PlaceCarsTrainDG
                 End If
                 currentRow = Nothing
             Next
+            On Error Resume Next
 
             Select Case mclsRCMBFunction.GetInternalEventType().ToString.ToUpper
                 Case "PICK UP"
@@ -123,7 +125,7 @@ Public Class PlaceCarsTrainDG
             Confirmation = Nothing
         End If
 
-
+SkipConfirmation:
     End Sub
     Private Sub btnFront_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFront.Click
         Dim Confirmation As New Confirmation()
