@@ -13,7 +13,7 @@ Public Class RCMBComm
 
     Private client As TcpClient = New TcpClient(AddressFamily.InterNetwork)
     Private netStream As NetworkStream
-    Private m_DataBuffer(0) As Byte
+    Private m_DataBuffer(-1) As Byte
     Private m_PacketBuffer() As Byte
     Private m_Output() As Byte
     Private EndOfMessageBuffer() As Byte
@@ -187,11 +187,15 @@ Public Class RCMBComm
     Public Sub Connect()
         Try
             mMutex.WaitOne()
-            client.Connect(Me.ServerAddress, CInt(Me.PortNo))
-            ReDim m_PacketBuffer(client.ReceiveBufferSize - 1)
-            If Encryption Then GenerateSymmetricEncryptorDecryptor()
-            Me.Connected = True
-            mMutex.ReleaseMutex()
+            Try
+                If client Is Nothing Then client = New TcpClient(AddressFamily.InterNetwork)
+                client.Connect(Me.ServerAddress, CInt(Me.PortNo))
+                ReDim m_PacketBuffer(client.ReceiveBufferSize - 1)
+                If Encryption Then GenerateSymmetricEncryptorDecryptor()
+                Me.Connected = True
+            Finally
+                mMutex.ReleaseMutex()
+            End Try
             EndOfMessageBuffer = System.Text.Encoding.ASCII.GetBytes(Me.EndOfMessageDelimiter)
             netStream = client.GetStream
             StartReceiving(netStream)
@@ -257,7 +261,6 @@ Public Class RCMBComm
             End If
 
             Dim iReDimBufferFrom As Integer = m_DataBuffer.Length
-            If iReDimBufferFrom = 1 Then iReDimBufferFrom = 0
             ReDim Preserve m_DataBuffer(iReDimBufferFrom + bytesRead - 1)
 
             SyncLock m_DataBuffer
@@ -278,6 +281,7 @@ Public Class RCMBComm
             End If
 
         Catch ex As Exception
+            StartReceiving(cn)
         End Try
     End Sub
 
@@ -300,7 +304,7 @@ Public Class RCMBComm
                     Array.Copy(tmpBuffer, m_DataBuffer, tmpBuffer.Length)
                 Else
                     Array.Clear(m_DataBuffer, 0, m_DataBuffer.Length)
-                    ReDim m_DataBuffer(0)
+                    ReDim m_DataBuffer(-1)
                 End If
                 decryptedData = DecryptData(encryptedData, encryptedData.Length)
                 If CheckMessageType(decryptedData.ToString()) = MessageType.DataMessage Then
@@ -384,7 +388,9 @@ Public Class RCMBComm
             Dim _networkStream As NetworkStream = CType(ar.AsyncState, NetworkStream)
             _networkStream.EndWrite(ar)
         Catch ex As Exception
-            Throw ex
+            Me.Connected = False
+            mThreadConnect = New Thread(AddressOf ServerConnectedThread)
+            mThreadConnect.Start()
         End Try
     End Sub
 
@@ -430,7 +436,7 @@ Public Class RCMBComm
         Dim StreamZip As GZipOutputStream = Nothing
 
         Try
-            bodyBytes = System.Text.Encoding.ASCII.GetBytes(Message)
+            bodyBytes = System.Text.Encoding.UTF8.GetBytes(Message)
 
             If Compression Or Encryption Then
 
