@@ -91,7 +91,7 @@ Public Class SelectBadOrderInvDG
                 End If
             End With
         Catch ex As Exception
-
+            If Not Me.IsDisposed Then MessageBox.Show(ex.Message)
         Finally
             dsBadOrderCode = Nothing
             objMobileIO = Nothing
@@ -194,7 +194,7 @@ Public Class SelectBadOrderInvDG
                 End If
             End With
         Catch ex As Exception
-
+            If Not Me.IsDisposed Then MessageBox.Show(ex.Message)
         Finally
             dsChargeCode = Nothing
             objMobileIO = Nothing
