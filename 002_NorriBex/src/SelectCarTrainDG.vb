@@ -170,6 +170,7 @@ Public Class SelectCarTrainDG
             End Select
 
         Catch ex As Exception
+            If Not Me.IsDisposed Then MessageBox.Show(ex.Message, My.Settings.AppName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
