@@ -50,6 +50,7 @@ Public Class SelectFanMoveTrackCarInventoryDG
                 If dgTrack.Item(dgTrack.Columns.Count - 1, rowx).Value = "" Then
                 Else
                     'Load up My class mclsRCMBFunction with data
+                    Err.Clear()
                     mclsRCMBFunction.SetLocation("After " & dgTrack.Item(dgTrack.Columns.Count - 2, rowx).Value.ToString.Substring(6, 11).Trim)
                     ' The grid columns are 1 car ID, 2 car sequence, 3 after-car initial and 4
                     ' after-car number. The Back button reads the same columns.
@@ -57,6 +58,7 @@ Public Class SelectFanMoveTrackCarInventoryDG
                     mclsRCMBFunction.SetSelectedCarSeq(CInt(dgTrack.Item(2, rowx).Value.ToString))
                     mclsRCMBFunction.SetAftercarinit(dgTrack.Item(3, rowx).Value.ToString)
                     mclsRCMBFunction.SetAftercarnbr(CInt(dgTrack.Item(4, rowx).Value.ToString))
+                    If Err.Number <> 0 Then Exit For
 
                     Select Case strEvt
                         Case "FANINVTO"
@@ -236,8 +238,6 @@ Public Class SelectFanMoveTrackCarInventoryDG
                 Next
             End If
 
-            Me.Dispose()
-            Me.Close()
         End If
 
     End Sub
