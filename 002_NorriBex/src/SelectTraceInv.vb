@@ -38,7 +38,11 @@ Public Class SelectTraceInv
         If TraceSignIn() = False Then Exit Sub
 
         ' TraceSignIn has already confirmed both fields are filled and the number text is numeric.
-        llngCarNbr = CInt(txtCarnbr.Text)
+        If Not Integer.TryParse(txtCarnbr.Text.Trim, llngCarNbr) Then
+            GenericMsgOK("Car Number should be Numeric", "Trace Cars")
+            txtCarnbr.Focus()
+            Exit Sub
+        End If
         lstrCarInit = txtCarInit.Text
         EndUseOrderedListArrayINV() ' Call Function to clear any Ordered Item List Array information
         Try
@@ -112,7 +116,7 @@ Public Class SelectTraceInv
 
             End With
             ' Setting this to Nothing stops the Finally block from disposing it a second time.
-            mdsMobile.Dispose()
+            If Not mdsMobile Is Nothing Then mdsMobile.Dispose()
             mdsMobile = Nothing
             txtCarInit.Focus()
             Application.DoEvents()
@@ -143,6 +147,9 @@ Public Class SelectTraceInv
             Exit Try
 
         Catch ex As System.Exception
+            If Me.IsDisposed Then Exit Try
+            ResetTrace()
+            GenericMsgOK(ex.Message, "Trace Cars")
             Exit Try
         Finally
             ' On the normal path this is already Nothing, so it only disposes when an exception
