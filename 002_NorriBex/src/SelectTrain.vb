@@ -66,10 +66,13 @@ Public Class SelectTrain
 
     Private Sub SetAncillaryButtons(ByVal iCount As Integer)
 
-        ' Buttons are only enabled here, when there are more rows than GridDisplayCount.
+        ' Buttons are enabled when there are more rows than GridDisplayCount, and disabled otherwise.
         If iCount > My.Settings.GridDisplayCount Then
             btnBottom.Enabled = True
             ScrollDownGridButton1.Enabled = True
+        Else
+            btnBottom.Enabled = False
+            ScrollDownGridButton1.Enabled = False
         End If
 
     End Sub
