@@ -19,6 +19,11 @@ Public Class TimeButton
         Me.Text = Format(Now, "hh:mm tt")
     End Sub
 
+    Private Sub TimeButton_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        tUpDown.Stop()
+        tUpDown.Dispose()
+    End Sub
+
     Private Sub InitializeComponent()
         '
         'TimeButton
