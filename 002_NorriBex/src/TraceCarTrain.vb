@@ -31,7 +31,11 @@ Public Class TraceCarTrain
         If TraceSignIn() = False Then
             Exit Sub
         End If
-        myCar = CInt(txtCarnbr.Text.Trim)
+        If Not Integer.TryParse(txtCarnbr.Text.Trim, myCar) Then
+            GenericMsgOK("Car Number should be Numeric", "Trace Cars")
+            txtCarnbr.Focus()
+            Exit Sub
+        End If
         myCarInt = txtCarInit.Text.Trim.Replace("'", "''")
         EndUseOrderedListArray()
 
@@ -87,7 +91,7 @@ Public Class TraceCarTrain
                     End If
                 End If
             End With
-            mDataset.Dispose()
+            If Not mDataset Is Nothing Then mDataset.Dispose()
             mDataset = Nothing
             txtCarInit.Focus()
             Application.DoEvents()
@@ -100,7 +104,7 @@ Public Class TraceCarTrain
                 GenericMsgOK("Unable to locate car " & myCarInt.Replace("''", "'") & " " & CStr(myCar), "Trace Cars")
             End If
         Catch ex As Exception
-
+            GenericMsgOK(ex.Message, "Trace Cars")
         Finally
             If Not (mDataset Is Nothing) Then
                 mDataset.Dispose()
