@@ -72,6 +72,9 @@ Public Class TrainMenu
                 LoadButtons(dstdata)
             End If
         Catch ex As Exception
+            If Me.IsDisposed Then Exit Try
+            Me.lblSelectAction.Text = "Unable to load train"
+            MessageBox.Show("Unable to load train: " & ex.Message)
         Finally
             dstdata = Nothing
             mio = Nothing
@@ -209,6 +212,7 @@ Public Class TrainMenu
                 End Select
             End If
         Catch ex As Exception
+            MessageBox.Show("Unable to look up station " & Me.TrainLocation & ": " & ex.Message)
         Finally
             dstdata = Nothing
             mio = Nothing
