@@ -49,6 +49,7 @@ Public Class TrainMenuAction
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, My.Settings.AppName)
         Finally
             dstData = Nothing
             cls = Nothing
@@ -123,8 +124,8 @@ Public Class TrainMenuAction
         Dim dstData As New DataSet
 
         Try
-            ' If Load found no train, _myOrigin is Nothing and Trim throws. The empty Catch then
-            ' leaves all station values unset.
+            ' If Load found no train, _myOrigin is Nothing and Trim throws, and the error goes
+            ' to the caller.
             dstData = cls.GetStationInfoByOrigin(_myOrigin.Trim)
             If Not dstData Is Nothing AndAlso dstData.Tables(0).Rows.Count > 0 Then
                 ' Captions are upper-cased to match, e.g. "Pick Up" becomes "PICK UP". Any other
@@ -155,7 +156,6 @@ Public Class TrainMenuAction
                 End Select
             End If
 
-        Catch ex As Exception
         Finally
             dstData = Nothing
             cls = Nothing
@@ -184,7 +184,7 @@ Public Class TrainMenuAction
     End Sub
 
     Public Sub OnGridRowClick(ByVal intRowNo As Int32)
-        On Error Resume Next
+        On Error GoTo ErrHandler
         ' InStr returns 0 when not found, so this runs for any type containing "TRACE", TRACETRACK
         ' included.
         If UCase(InStr(mclsRCMBFunction.GetTraceandViewCarEventType.ToString, "TRACE")) <> 0 Then
@@ -239,6 +239,9 @@ Public Class TrainMenuAction
                     frm = Nothing
                 End If
         End Select
+        Exit Sub
+ErrHandler:
+        If Not Me.IsDisposed Then MessageBox.Show(Err.Description, My.Settings.AppName)
     End Sub
 
     Private Sub dgvSelect_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSelect.CellClick
