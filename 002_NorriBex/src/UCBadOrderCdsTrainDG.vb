@@ -59,6 +59,8 @@ Public Class UCBadOrderCdsTrainDG
 
             Cursor.Current = System.Windows.Forms.Cursors.Default
         Catch ex As Exception
+            SetReorderVal(dgvSelect, False, 0)
+            MessageBox.Show(ex.Message)
         Finally
             Cursor.Current = System.Windows.Forms.Cursors.Default
         End Try
