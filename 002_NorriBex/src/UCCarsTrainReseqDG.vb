@@ -87,6 +87,7 @@ Public Class UCCarsTrainReseqDG
                 RecheckSelectedRows(dgvSelect)
             End With
         Catch ex As Exception
+            MessageBox.Show(ex.Message, _ucPanelTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Cursor.Current = Cursors.Default
         End Try
