@@ -134,6 +134,8 @@ Public Class UCCarsforTraceDG
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            SetAncillaryButtons(dgvSelect.RowCount)
+            MessageBox.Show(ex.Message)
 
         Finally
 
@@ -212,8 +214,8 @@ Public Class UCCarsforTraceDG
         Dim txtholding As TextBox = ParentHoldingTextBox
         Dim dgvTemp As DataGridView = dgvSelect
 
-        ' Any failing step is skipped and the loop carries on to the next row.
-        On Error Resume Next
+        ' Any failing step stops the range and the message is shown.
+        On Error GoTo RangeError
 
         If mbSel2 = False Then
             Exit Sub
@@ -246,12 +248,14 @@ Public Class UCCarsforTraceDG
             ' Any entry with this row's description is cleared first, so a car picked again is not
             ' recorded twice. The cleared slot stays in the array, so its length is not a count of
             ' picked cars.
-            For idx = 0 To maOrderedArray.GetLength(0) - 1
-                If maOrderedArray(idx).sDescription = dgvTemp.Item(dgvTemp.Columns.Count - 2, iCtr).Value.ToString Then
-                    Array.Clear(maOrderedArray, idx, 1)
+            If Not IsNothing(maOrderedArray) Then
+                For idx = 0 To maOrderedArray.GetLength(0) - 1
+                    If maOrderedArray(idx).sDescription = dgvTemp.Item(dgvTemp.Columns.Count - 2, iCtr).Value.ToString Then
+                        Array.Clear(maOrderedArray, idx, 1)
 
-                End If
-            Next
+                    End If
+                Next
+            End If
             If Not IsNothing(maOrderedArray) Then
                 iCount = maOrderedArray.GetLength(0)
             End If
@@ -274,6 +278,11 @@ Public Class UCCarsforTraceDG
         txtholding.Text = sTagvalue
 
         Cursor.Current = Cursors.Default
+        Exit Sub
+RangeError:
+        Cursor.Current = Cursors.Default
+        ResetRange(False)
+        MessageBox.Show(Err.Description)
     End Sub
 
 
