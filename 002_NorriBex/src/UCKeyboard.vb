@@ -70,7 +70,9 @@ Public Class UCKeyboard
 
         If linkedfield.SelectionLength > 0 Then
             ' Delete selected text
-            linkedfield.Text = linkedfield.Text.Remove(linkedfield.SelectionStart, linkedfield.SelectionLength)
+            Dim selstart As Integer = linkedfield.SelectionStart
+            linkedfield.Text = linkedfield.Text.Remove(selstart, linkedfield.SelectionLength)
+            linkedfield.SelectionStart = selstart
         End If
 
         ' The test reduces to shiftkey alone, because both branches need shiftkey and together
@@ -83,7 +85,7 @@ Public Class UCKeyboard
         End If
 
         Dim curselst As Integer = linkedfield.SelectionStart
-        If curselst = 0 Then
+        If curselst = linkedfield.TextLength Then
             linkedfield.AppendText(key)
         Else
             linkedfield.Text = linkedfield.Text.Insert(curselst, key)

@@ -366,6 +366,24 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub Trace_TheKeyboard_TypesAtTheCaret_AndOverWhatIsSelected()
+        [On](Of SelectTraceInv)(Function(f)
+                                    f.UcKeyboard1.SetLinkedTextBox(f.txtCarnbr)
+                                    f.txtCarnbr.Text = "2017"
+                                    f.txtCarnbr.SelectionStart = 0
+                                    Press(f.UcKeyboard1.btn4)
+                                    Say(f.txtCarnbr.Text)
+                                    f.txtCarnbr.Select(1, 3)
+                                    Press(f.UcKeyboard1.btn9)
+                                    NorriBex.My.MySettings.Default.ParentMenu = "InvMenu"
+                                    Return Say(f.txtCarnbr.Text) AndAlso Press(f.BackButton1)
+                                End Function)
+        Pick("Trace")
+
+        Assert.Equal({"42017", "497"}, said)
+    End Sub
+
+    <Fact>
     Public Sub Trace_ATaskAfterACharge_ShowsNoCodeOnItsConfirmation()
         ' Reported: the trace menu kept the code of the task before for the next one.
         [On](Of SelectTraceInv)(Function(f) TypeCar(f, "GATX", "42017"))
