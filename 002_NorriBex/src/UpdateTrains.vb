@@ -73,7 +73,9 @@ Public Class UpdateTrains
             dgvTrains.Enabled = True
             cbUpdateList.Enabled = True
         Catch ex As Exception
-
+            lblInfo.Text = "Unable to load list of Trains. " & ex.Message
+            dgvTrains.Enabled = True
+            cbUpdateList.Enabled = True
         Finally
             If m_MobileIO IsNot Nothing Then
                 m_MobileIO = Nothing
@@ -82,8 +84,8 @@ Public Class UpdateTrains
         End Try
     End Sub
     ''' <summary>
-    ''' Scroll buttons are only ever enabled here, never disabled. A count of 0 disables both
-    ''' selection buttons.
+    ''' Scroll buttons are enabled when there are more rows than GridDisplayCount, and disabled
+    ''' otherwise. A count of 0 disables both selection buttons.
     ''' </summary>
     Private Sub SetAncillaryButtons(ByVal iCount As Integer)
 
@@ -91,6 +93,9 @@ Public Class UpdateTrains
             'Enable Up Down Buttons
             Me.BottomButtonGrid.Enabled = True
             Me.ScrollDownGridButton.Enabled = True
+        Else
+            Me.BottomButtonGrid.Enabled = False
+            Me.ScrollDownGridButton.Enabled = False
         End If
 
         If iCount = 0 Then
