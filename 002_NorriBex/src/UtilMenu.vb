@@ -123,8 +123,10 @@ Public Class UtilMenu
   Private Sub EnableDisableOptions(ByVal bEnable As Boolean)
     If bEnable Then
       'Enable all the options
-      Call EnableSpecificDGRow(0, 1, dgvmenu)
-      dgvmenu(1, 0).Value = String.Empty
+      If miUserRoadsCount <> 1 Then
+        Call EnableSpecificDGRow(0, 1, dgvmenu)
+        dgvmenu(1, 0).Value = String.Empty
+      End If
       Call EnableSpecificDGRow(1, 1, dgvmenu)
       dgvmenu(1, 1).Value = String.Empty
       Call EnableSpecificDGRow(2, 1, dgvmenu)
@@ -149,10 +151,11 @@ Public Class UtilMenu
       Call EnableDisableOptions(False)
       Me.lblConnectionStatus.ForeColor = Color.Red
       ' A disconnect while roads are loading would otherwise leave the menu and back buttons
-      ' disabled.
+      ' and the list disabled.
       If Not Me.MenuButton.Enabled Then
         Me.MenuButton.Enabled = True
         Me.BackButton.Enabled = True
+        Me.dgvmenu.Enabled = True
       End If
     Else
       Call EnableDisableOptions(True)
