@@ -2,6 +2,7 @@ Public Class frmPendingMsgs
     Dim clsmobileio As New MobileIO(My.Settings.DBConn)
     Private Delegate Sub DisplayMessage(ByVal piCount As Integer)
     Private Delegate Sub CloseForm(ByVal result As DialogResult)
+    Private _stopPolling As New System.Threading.ManualResetEvent(False)
 
 
     Private Sub frmPendingMsgs_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -13,6 +14,7 @@ Public Class frmPendingMsgs
 
             'Runs a thread to check for pending messages every 5 seconds
             _thrdMain = New System.Threading.Thread(New Threading.ThreadStart(AddressOf CheckforPendingMessages))
+            _thrdMain.IsBackground = True
             _thrdMain.Start()
 
         Else
@@ -33,13 +35,14 @@ Public Class frmPendingMsgs
 
         Do
             ilastCount = GetPendingMessagesCount()
+            If _stopPolling.WaitOne(0) Then Return
 
             If ilastCount > 0 Then
                 UpdateStatus(ilastCount)
 
                 ' Waits only while messages remain, so a zero count closes at once instead of
                 ' after another five seconds.
-                System.Threading.Thread.Sleep(5000)
+                If _stopPolling.WaitOne(5000) Then Return
             End If
         Loop While ilastCount <> 0 AndAlso Not Me.IsDisposed
 
@@ -98,6 +101,7 @@ Public Class frmPendingMsgs
             Me.Invoke(d, New Object() {result})
         Else
             Try
+                _stopPolling.Set()
                 Me.DialogResult = result
                 Me.Close()
                 Me.Dispose()
