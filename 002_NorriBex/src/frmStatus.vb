@@ -48,18 +48,23 @@ Public Class frmStatus
 
         Dim oOS As ManagementClass
         Dim oMO As ManagementObject
-        Dim oMOC As ManagementObjectCollection
+        Dim oMOC As ManagementObjectCollection = Nothing
         Dim oResults As String = String.Empty
 
         oOS = New ManagementClass("Win32_OperatingSystem")
-        oMOC = oOS.GetInstances()
+        Try
+            oMOC = oOS.GetInstances()
 
-        ' Only the last instance's values are kept; Win32_OperatingSystem normally yields one.
-        ' With no instances the result stays empty. Both figures are in kilobytes, e.g. "512000
-        ' KB/2048000 KB".
-        For Each oMO In oMOC
-            oResults = String.Format("{0} KB/{1} KB", oMO.Item("FreePhysicalMemory").ToString(), oMO.Item("TotalVisibleMemorySize").ToString())
-        Next
+            ' Only the last instance's values are kept; Win32_OperatingSystem normally yields one.
+            ' With no instances the result stays empty. Both figures are in kilobytes, e.g. "512000
+            ' KB/2048000 KB".
+            For Each oMO In oMOC
+                oResults = String.Format("{0} KB/{1} KB", oMO.Item("FreePhysicalMemory").ToString(), oMO.Item("TotalVisibleMemorySize").ToString())
+            Next
+        Finally
+            If oMOC IsNot Nothing Then oMOC.Dispose()
+            oOS.Dispose()
+        End Try
 
         Return oResults
 

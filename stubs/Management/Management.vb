@@ -19,6 +19,10 @@ Namespace System.Management
 
     Public Class ManagementObjectCollection
         Inherits List(Of ManagementObject)
+
+        ' Holds nothing to release.
+        Public Sub Dispose()
+        End Sub
     End Class
 
     Public Class ManagementClass
@@ -42,6 +46,10 @@ Namespace System.Management
             result.Add(os)
             Return result
         End Function
+
+        ' Holds nothing to release.
+        Public Sub Dispose()
+        End Sub
     End Class
 
     Public Class ManagementObjectSearcher
