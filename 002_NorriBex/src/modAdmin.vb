@@ -297,7 +297,7 @@ Module modAdmin
 
             maRCMBDataHold(iCnt).stiAftercarnbr = mclsRCMBFunction.GetAftercarnbr()
 
-            maRCMBDataHold(iCnt).stsToTrackName = mclsRCMBFunction.GetToTrackID.ToString.Trim
+            maRCMBDataHold(iCnt).stsToTrackName = mclsRCMBFunction.GetToTrackName.ToString.Trim
             ' CInt raises on an empty or non-numeric value. The catch only shows the message,
             ' leaving the new snapshot partly filled.
             maRCMBDataHold(iCnt).stiSelectCarID = CInt(mclsRCMBFunction.GetSelectedCarID.ToString.Trim)
@@ -974,8 +974,8 @@ Module modAdmin
                                 ' spaces. The padding lines columns up only for values within
                                 ' those widths.
                                 sText &= Strings.Left(maRCMBDataHold(i).staDataLine(j).ToString, 17)
-                                sText &= " to " & maRCMBDataHold(i).stsToStation.ToString.Trim & Space(7 - maRCMBDataHold(i).stsToStation.ToString.Trim.Length)
-                                sText &= " " & maRCMBDataHold(i).stsToTrack.ToString.Trim & Space(10 - maRCMBDataHold(i).stsToTrack.ToString.Trim.Length)
+                                sText &= " to " & maRCMBDataHold(i).stsToStation.ToString.Trim & Space(Math.Max(0, 7 - maRCMBDataHold(i).stsToStation.ToString.Trim.Length))
+                                sText &= " " & maRCMBDataHold(i).stsToTrack.ToString.Trim & Space(Math.Max(0, 10 - maRCMBDataHold(i).stsToTrack.ToString.Trim.Length))
                                 sText &= " " & maRCMBDataHold(i).stsLocation.ToString.Trim
                             Case Else
                                 sText &= maRCMBDataHold(i).staDataLine(j).ToString
@@ -1288,7 +1288,7 @@ Module modAdmin
     Public Sub UpdateOrderedArray(ByRef aCurArray() As MobileIO.OrderedArray)
         Dim i, idx As Integer
 
-        For i = 0 To maOrderedArray.GetUpperBound(idx)
+        For i = 0 To maOrderedArrayViewTrace.GetUpperBound(idx)
             ReDim Preserve aCurArray(i)
             aCurArray(i).iRecordID = maOrderedArrayViewTrace(i).iRecordID
             aCurArray(i).sDescription = maOrderedArrayViewTrace(i).sDescription
