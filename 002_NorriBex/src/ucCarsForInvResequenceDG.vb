@@ -69,7 +69,7 @@ Public Class ucCarsForInvResequenceDG
     End Sub
 
     Public Sub ucCarsForInvResequenceDG_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' Exceptions are caught and dropped; the cursor is still restored after the block.
+        ' Exceptions are caught and reported; the cursor is still restored after the block.
         Try
             Cursor.Current = Cursors.WaitCursor
             ResetRange(False)
@@ -90,6 +90,7 @@ Public Class ucCarsForInvResequenceDG
 
             RecheckSelectedRows(dgvSelect)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         Finally
         End Try
 
