@@ -85,10 +85,12 @@ Public Class ucCarsForInventoryDG
             End If
 
         Catch ex As Exception
+            SetAncillaryButtons(dgvSelect.RowCount)
+            MessageBox.Show(ex.Message)
         Finally
         End Try
         If Not mclsSQLCE Is Nothing Then mclsSQLCE = Nothing
-        ' This still runs on failure, because the Catch swallows the error and leaves the grid
+        ' This still runs on failure, after the Catch reports the error, which may leave the grid
         ' unbound.
         Cursor.Current = Cursors.Default
     End Sub
