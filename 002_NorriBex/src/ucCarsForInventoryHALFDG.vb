@@ -71,6 +71,7 @@ Public Class ucCarsForInventoryHALFDG
             SetBlockSwitchCols(dgvSelect)
             SetAncillaryButtons(dgvSelect.RowCount)
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
 
         End Try
@@ -246,8 +247,8 @@ Public Class ucCarsForInventoryHALFDG
                 ' is handled.
                 If maOrderedArray(iDeletion).sDescription = dgvSelect.Item(dgvSelect.Columns.Count - 2, iWhich).Value.ToString Then
 
-                    Array.Clear(maOrderedArray, iDeletion, 1)
-                    ReDim Preserve maOrderedArray(maOrderedArray.GetLength(iArray) - 1)
+                    Array.Copy(maOrderedArray, iDeletion + 1, maOrderedArray, iDeletion, maOrderedArray.GetLength(iArray) - iDeletion - 1)
+                    ReDim Preserve maOrderedArray(maOrderedArray.GetLength(iArray) - 2)
                     Exit Sub
 
                 End If
@@ -376,6 +377,8 @@ Public Class ucCarsForInventoryHALFDG
 
             ' Start the range selection, paint the rows blue, and store their descriptions in "maOrderedArray"
             For iX = miSelRange1 To miSelRange2
+
+                If tmpDataGridView.Item(iCol, iX).Value = "^" Then Continue For
 
                 tmpDataGridView.Item(iCol, iX).Value = Chr(187)
 
