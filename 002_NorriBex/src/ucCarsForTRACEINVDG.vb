@@ -84,6 +84,7 @@ Public Class ucCarsForTRACEINVDG
             End If
             Cursor.Current = Cursors.Default
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         Finally
 
