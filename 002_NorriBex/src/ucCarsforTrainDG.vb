@@ -146,6 +146,7 @@ Public Class UCCarsforTrainDG
             End With
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             ' Runs in Finally so the wait cursor is cleared even when loading throws.
             Cursor.Current = Cursors.Default
@@ -241,64 +242,71 @@ Public Class UCCarsforTrainDG
         Dim l As Integer = 0
         Dim p As Integer = 0
         With dgvSelect
-            On Error Resume Next
+            Try
 
-            Cursor.Current = Cursors.WaitCursor
+                Cursor.Current = Cursors.WaitCursor
 
-            Dim IntTmp As Integer
-            IntTmp = miSelRange2
-            ' Put the range in ascending order. For example, clicking row 7 and then row 3 marks
-            ' rows 3 to 7.
-            If IntTmp < miSelRange1 Then
-                'swap
-                miSelRange2 = miSelRange1
-                miSelRange1 = IntTmp
-            End If
-
-            t = .Columns.Count - 1
-            SelCount = 0
-            For i = miSelRange1 To miSelRange2
-                ' The last column holds the selected marker. The count loop below compares against
-                ' the literal "»", so these two must stay in step.
-                .Item(t, i).Value = Chr(187)
-                'check box in first column
-                .Item(t, i).Style.BackColor = Color.Blue
-                .Item(t, i).Style.ForeColor = Color.White
-                .Item(t, i).Style.SelectionBackColor = Color.Blue
-                .Item(t, i).Style.SelectionForeColor = Color.White
-                ' SelCount is 0 here, so the check image goes into column 0.
-                .Item(SelCount, i).Value = My.Resources.CheckSmall
-
-                ' Drop any earlier entry with the same second-to-last-column text so a car already
-                ' selected is not listed twice. Array.Clear blanks the slot in place and does not
-                ' shrink the array.
-                For l = 0 To maOrderedArray.GetLength(k) - 1
-                    If maOrderedArray(l).sDescription = .Item(.Columns.Count - 2, i).Value.ToString Then
-                        System.Array.Clear(maOrderedArray, l, 1)
-                    End If
-                Next
-                p = 0
-                If Not IsNothing(maOrderedArray) Then
-                    p = maOrderedArray.GetLength(k)
+                Dim IntTmp As Integer
+                IntTmp = miSelRange2
+                ' Put the range in ascending order. For example, clicking row 7 and then row 3 marks
+                ' rows 3 to 7.
+                If IntTmp < miSelRange1 Then
+                    'swap
+                    miSelRange2 = miSelRange1
+                    miSelRange1 = IntTmp
                 End If
-                ' Grow the array by one and append at the old length. When the array is Nothing, p
-                ' stays 0 and a one-element array is made.
-                ReDim Preserve maOrderedArray(p)
-                maOrderedArray(p).iRecordID = CInt(.Item(1, i).Value.ToString)
-                maOrderedArray(p).sDescription = .Item(.Columns.Count - 2, i).Value.ToString
-            Next
-            ' Recount over every row, not just the range, so cars selected before this range are
-            ' included in the total.
-            SelCount = 0
-            For l = 0 To .RowCount - 1
-                If .Item(t, l).Value = "»" Then SelCount += 1
-            Next
-            ResetRange(False)
-            ' Setting this text raises TextChanged, which copies the count to the parent's box and
-            ' updates the Select All caption.
-            ParentHoldingTextBox.Text = SelCount
 
-            Cursor.Current = Cursors.Default
+                t = .Columns.Count - 1
+                SelCount = 0
+                For i = miSelRange1 To miSelRange2
+                    ' The last column holds the selected marker. The count loop below compares against
+                    ' the literal "»", so these two must stay in step.
+                    .Item(t, i).Value = Chr(187)
+                    'check box in first column
+                    .Item(t, i).Style.BackColor = Color.Blue
+                    .Item(t, i).Style.ForeColor = Color.White
+                    .Item(t, i).Style.SelectionBackColor = Color.Blue
+                    .Item(t, i).Style.SelectionForeColor = Color.White
+                    ' SelCount is 0 here, so the check image goes into column 0.
+                    .Item(SelCount, i).Value = My.Resources.CheckSmall
+
+                    ' Drop any earlier entry with the same second-to-last-column text so a car already
+                    ' selected is not listed twice. Array.Clear blanks the slot in place and does not
+                    ' shrink the array.
+                    If Not IsNothing(maOrderedArray) Then
+                        For l = 0 To maOrderedArray.GetLength(k) - 1
+                            If maOrderedArray(l).sDescription = .Item(.Columns.Count - 2, i).Value.ToString Then
+                                System.Array.Clear(maOrderedArray, l, 1)
+                            End If
+                        Next
+                    End If
+                    p = 0
+                    If Not IsNothing(maOrderedArray) Then
+                        p = maOrderedArray.GetLength(k)
+                    End If
+                    ' Grow the array by one and append at the old length. When the array is Nothing, p
+                    ' stays 0 and a one-element array is made.
+                    ReDim Preserve maOrderedArray(p)
+                    maOrderedArray(p).iRecordID = CInt(.Item(1, i).Value.ToString)
+                    maOrderedArray(p).sDescription = .Item(.Columns.Count - 2, i).Value.ToString
+                Next
+                ' Recount over every row, not just the range, so cars selected before this range are
+                ' included in the total.
+                SelCount = 0
+                For l = 0 To .RowCount - 1
+                    If .Item(t, l).Value = "»" Then SelCount += 1
+                Next
+                ResetRange(False)
+                ' Setting this text raises TextChanged, which copies the count to the parent's box and
+                ' updates the Select All caption.
+                ParentHoldingTextBox.Text = SelCount
+
+                Cursor.Current = Cursors.Default
+            Catch ex As Exception
+                ResetRange(False)
+                Cursor.Current = Cursors.Default
+                MessageBox.Show(ex.Message)
+            End Try
         End With
 
     End Sub
