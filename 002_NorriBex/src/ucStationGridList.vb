@@ -24,9 +24,9 @@ Public Class ucStationGridList
     End Sub
 
     Private Sub dgvSelectStation_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSelectStation.CellClick
-        ' Any error is skipped and the handler carries on with the next statement, so one failing
-        ' step does not stop the rest of the selection.
-        On Error Resume Next
+        ' Any error stops the selection, restores the control and reports the error, so no later
+        ' step runs on stale or missing data.
+        On Error GoTo CellClickError
         Dim iIndex As Integer
         Dim sEvent As String
         Dim frmNext As Form
@@ -107,6 +107,12 @@ Public Class ucStationGridList
                     frmNext = Nothing
             End Select
         End If
+        Exit Sub
+CellClickError:
+        If Me.IsDisposed Then Exit Sub
+        Me.Enabled = True
+        Cursor.Current = Cursors.Default
+        MessageBox.Show(Err.Description)
     End Sub
 
     Public Sub New()
