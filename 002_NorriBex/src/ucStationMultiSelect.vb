@@ -45,7 +45,7 @@ Public Class ucStationMultiSelect
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         Finally
             If Not oDB Is Nothing Then
                 oDB = Nothing
