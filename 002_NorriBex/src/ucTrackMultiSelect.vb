@@ -87,6 +87,7 @@ Public Class ucTrackMultiSelect
 
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             If Not mIO Is Nothing Then mIO = Nothing
             Cursor.Current = Cursors.Default
