@@ -99,6 +99,7 @@ Public Class ucTracksGridListDG
         ' track query fails.
         On Error Resume Next
         dgvSelectTracks.Rows.Clear()
+        Err.Clear()
 
         Select Case sEventType
             ' Only set out and move-to events list tracks at the destination station, without car
@@ -114,6 +115,11 @@ Public Class ucTracksGridListDG
             Case Else
                 dgvSelectTracks.DataSource = m_MobileIO.GetTargetedTrackListWCarCount(mclsRCMBFunction.GetFromStationID.ToString.Trim, True, False)
         End Select
+        If Err.Number <> 0 Then
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+            MsgBox("Unable to load the track list: " & Err.Description, MsgBoxStyle.Exclamation)
+            Err.Clear()
+        End If
 
         SetAncillaryButtons(dgvSelectTracks.RowCount)
         If dgvSelectTracks.RowCount = 0 Then
