@@ -34,8 +34,8 @@ Public Class ucTracksListHALFDG
 
         Cursor.Current = Cursors.WaitCursor
 
-        ' From here on, errors are skipped. A failed query leaves the cleared grid, and the steps
-        ' below still run with a row count of 0.
+        ' From here on, errors are skipped, except a failed track query, which is reported and
+        ' stops the load before the row setup.
         On Error Resume Next
         dgvSelect.Rows.Clear()
 
@@ -43,7 +43,13 @@ Public Class ucTracksListHALFDG
             'Working with target tracks
             'Must find out what is the select Destination/Track Block to populate show
             Case Else
+                Err.Clear()
                 dgvSelect.DataSource = db.GetTargetedTrackList(modAdmin.mclsRCMBFunction.GetToStationID.ToString().Trim, True)
+                If Err.Number <> 0 Then
+                    Cursor.Current = Cursors.Default
+                    MessageBox.Show(Err.Description)
+                    Exit Sub
+                End If
                 SetAncillaryButtons(dgvSelect.RowCount)
                 If dgvSelect.RowCount = 0 Then
                     modAdmin.SetReorderVal(dgvSelect, False, 0)
