@@ -18,7 +18,7 @@ Public Class CheckAllButtonDG
         Dim lColRowCountCol As Integer = 0
         Dim lOrderIdx As Integer = 0
         Dim lOAElementCount As Integer = 0
-        Dim FOOT As New TextBox
+        Dim txtParentHolding As New TextBox
         Dim dgv As DataGridView = _ucDataGridView
         ' Any failing statement is skipped and execution carries on, so an empty or missing cell
         ' does not stop the loop.
@@ -28,11 +28,11 @@ Public Class CheckAllButtonDG
         For i As Integer = 0 To Parent.Controls.Count - 1
             ' The count box is found by name, ignoring case, among this button's siblings.
             If TypeOf (Parent.Controls(i)) Is TextBox And UCase(Parent.Controls(i).Name) = UCase("ParentHoldingTextBox") Then
-                FOOT = Parent.Controls(i)
+                txtParentHolding = Parent.Controls(i)
                 Exit For
             End If
         Next
-        If Not IsNothing(FOOT) AndAlso Not IsNothing(dgv) Then
+        If Not IsNothing(txtParentHolding) AndAlso Not IsNothing(dgv) Then
             lColRowCountCol = 0
             For lRow = 0 To dgv.RowCount - 1
                 ' Only the last column is visited; it holds the pick mark.
@@ -73,7 +73,7 @@ Public Class CheckAllButtonDG
                                     maOrderedArray(lOAElementCount).sDescription = dgv.Item(dgv.Columns.Count - 2, lRow).Value.ToString
                                 End If
                         End Select
-                        'Write to dgv total rowcount to FOOT value
+                        'Write to dgv total rowcount to txtParentHolding value
                     End If
                 Next
             Next
@@ -83,7 +83,7 @@ Public Class CheckAllButtonDG
         Else
             Me.Text = Replace(Me.Text, "Select", "Clear")
         End If
-        FOOT.Text = lCount
+        txtParentHolding.Text = lCount
         Cursor.Current = Cursors.Default
     End Sub
 

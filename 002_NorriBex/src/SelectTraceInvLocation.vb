@@ -93,12 +93,12 @@ Public Class SelectTraceInvLocation
         mclsRCMBFunction.ClearDataLineArray()
         LoadID_DataToArraysCARSDG(Nothing, True)
 
-        Dim largs As New InvTraceMenu
+        Dim frmInvTraceMenu As New InvTraceMenu
 
-        ShowNext(largs, Me)
+        ShowNext(frmInvTraceMenu, Me)
         Me.Show()
         Me.Activate()
-        largs = Nothing
+        frmInvTraceMenu = Nothing
 
         ' Runs only after ShowNext returns and this form is shown again.
         UpdateOrderedArray(maOrderedArray)

@@ -24,7 +24,7 @@ Public Class TraceCarTrain
         Dim myCar As Integer
         Dim myCarInt As String
         Dim mssql As String = String.Empty
-        Dim trwwine As TraceCarTrainLocation
+        Dim frmTraceLocation As TraceCarTrainLocation
         Dim blocated As Boolean
 
 
@@ -97,9 +97,9 @@ Public Class TraceCarTrain
             Application.DoEvents()
 
             If blocated = True Then
-                trwwine = New TraceCarTrainLocation()
-                ShowNext(trwwine, Me)
-                trwwine = Nothing
+                frmTraceLocation = New TraceCarTrainLocation()
+                ShowNext(frmTraceLocation, Me)
+                frmTraceLocation = Nothing
             Else
                 GenericMsgOK("Unable to locate car " & myCarInt.Replace("''", "'") & " " & CStr(myCar), "Trace Cars")
             End If
