@@ -1458,8 +1458,8 @@ Public Class Confirmation
         lbltrain.Enabled = False
     End Sub
 
-    Public Sub setTrainHeaderID(ByVal artTrainHeaderID As Integer)
-        trainheaderid = artTrainHeaderID
+    Public Sub setTrainHeaderID(ByVal argTrainHeaderID As Integer)
+        trainheaderid = argTrainHeaderID
     End Sub
 
     ''' <summary>

@@ -430,7 +430,7 @@ Public Class RCMBComm
 
     Private Function EncryptData(ByVal Message As String) As Byte()
         Dim bodyBytes() As Byte
-        Dim lzwEncrypted() As Byte = Nothing
+        Dim compressedBytes() As Byte = Nothing
         Dim encrypted() As Byte = Nothing
         Dim StreamCrypt As CryptoStream = Nothing
         Dim StreamZip As GZipOutputStream = Nothing
@@ -446,17 +446,17 @@ Public Class RCMBComm
                         StreamZip.Write(bodyBytes, 0, bodyBytes.Length)
                         StreamZip.Flush()
                         StreamZip.Close()
-                        lzwEncrypted = CompressMemoryStream.ToArray()
+                        compressedBytes = CompressMemoryStream.ToArray()
                     End Using
                 Else
-                    lzwEncrypted = bodyBytes
+                    compressedBytes = bodyBytes
                 End If
 
                 If Encryption Then
 
                     Using EncryptMemoryStream As New MemoryStream()
                         StreamCrypt = New CryptoStream(EncryptMemoryStream, CryptoProviderEncryptor, CryptoStreamMode.Write)
-                        StreamCrypt.Write(lzwEncrypted, 0, lzwEncrypted.Length)
+                        StreamCrypt.Write(compressedBytes, 0, compressedBytes.Length)
                         If Not StreamCrypt Is Nothing Then
                             StreamCrypt.FlushFinalBlock()
                             StreamCrypt.Close()
@@ -464,7 +464,7 @@ Public Class RCMBComm
                         encrypted = EncryptMemoryStream.ToArray
                     End Using
                 Else
-                    encrypted = lzwEncrypted
+                    encrypted = compressedBytes
                 End If
             Else
                 encrypted = bodyBytes

@@ -205,7 +205,7 @@ Public Class SelectResequenceCarInventoryDG
         Dim iMovedCount As Integer
 
         With UcCarsForInvResequenceDG1.dgvSelect
-            Dim iTonRow As Integer = UcCarsForInvResequenceDG1.dgvSelect.FirstDisplayedScrollingRowIndex
+            Dim iTopRow As Integer = UcCarsForInvResequenceDG1.dgvSelect.FirstDisplayedScrollingRowIndex
             Dim iButtCol As Integer = .Columns.Count - 1
             Dim iButtRow As Integer = .Rows.Count
 
@@ -228,16 +228,16 @@ Public Class SelectResequenceCarInventoryDG
 
                             ' A car moved above the first visible row scrolls the grid back nine
                             ' rows. A negative result is clamped below.
-                            If iTestRow - 1 < iTonRow Then iTonRow = iTonRow - 9
+                            If iTestRow - 1 < iTopRow Then iTopRow = iTopRow - 9
                         End If
                     Next
 
-                    If iTonRow < 0 Then iTonRow = 0
+                    If iTopRow < 0 Then iTopRow = 0
                 Catch ex As Exception
 
                 End Try
             Else
-                iTonRow = 0
+                iTopRow = 0
 
                 Try
 
@@ -302,7 +302,7 @@ Public Class SelectResequenceCarInventoryDG
 
             dstDataWorking.AcceptChanges()
             btnUP.Text = "Up"
-            ButtonClickedHandling(iTonRow, sender, e)
+            ButtonClickedHandling(iTopRow, sender, e)
         End With
     End Sub
 
@@ -370,10 +370,10 @@ Public Class SelectResequenceCarInventoryDG
         Dim iTCSWRow As Integer
         Dim iDCSGID As Integer
         Dim iDCSGRow As Integer
-        Dim iTonRow As Integer
+        Dim iTopRow As Integer
 
         With UcCarsForInvResequenceDG1.dgvSelect
-            iTonRow = .FirstDisplayedScrollingRowIndex
+            iTopRow = .FirstDisplayedScrollingRowIndex
 
             Dim iButtCol As Integer = .Columns.Count - 1
             Dim iButtRow As Integer = .Rows.Count
@@ -401,12 +401,12 @@ Public Class SelectResequenceCarInventoryDG
                             ' iTestRow + 2 is the car's new one-based position. Once it is past
                             ' the visible window (first visible row plus GridDisplayCount), that
                             ' car becomes the top visible row.
-                            If CInt(iTestRow + 2) > CInt(iTonRow) + My.Settings.GridDisplayCount Then
-                                iTonRow = iTestRow
+                            If CInt(iTestRow + 2) > CInt(iTopRow) + My.Settings.GridDisplayCount Then
+                                iTopRow = iTestRow
                             End If
                         End If
                     Next
-                    If iTonRow < 0 Then iTonRow = 0
+                    If iTopRow < 0 Then iTopRow = 0
                 Catch ex As Exception
 
                 End Try
@@ -460,7 +460,7 @@ Public Class SelectResequenceCarInventoryDG
                         dstDataDisplay.Item(iTCIRow)(1) = CInt(dstDataDisplay.Item(iTCIRow).Item(1).ToString) - 999000
                         dstDataDisplay.Item(iTCIRow).EndEdit()
                     Next
-                    iTonRow = UcCarsForInvResequenceDG1.dgvSelect.Rows.Count - 1
+                    iTopRow = UcCarsForInvResequenceDG1.dgvSelect.Rows.Count - 1
                 Catch ex As Exception
 
                 End Try
@@ -468,7 +468,7 @@ Public Class SelectResequenceCarInventoryDG
 
             dstDataWorking.AcceptChanges()
             btnDown.Text = "Down"
-            ButtonClickedHandling(iTonRow, sender, e)
+            ButtonClickedHandling(iTopRow, sender, e)
         End With
     End Sub
 
@@ -484,10 +484,10 @@ Public Class SelectResequenceCarInventoryDG
         Dim iSecondSavey As String
         Dim iLastrow As Integer
         Dim iLastSecondRow As Integer
-        Dim iTonRow As Integer
+        Dim iTopRow As Integer
 
         With UcCarsForInvResequenceDG1.dgvSelect
-            iTonRow = .FirstDisplayedScrollingRowIndex
+            iTopRow = .FirstDisplayedScrollingRowIndex
             Dim iButtCol As Integer = .Columns.Count - 1
             Dim iButtRow As Integer = .RowCount
 
@@ -538,7 +538,7 @@ Public Class SelectResequenceCarInventoryDG
 
             End Try
 
-            ButtonClickedHandling(iTonRow, sender, e)
+            ButtonClickedHandling(iTopRow, sender, e)
         End With
     End Sub
 
