@@ -76,7 +76,7 @@ Public Class ChangeDateTime
     End Sub
 
     Private Sub btnHoursMinus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHoursMinus.Click
-        SubstractHour()
+        SubtractHour()
         ' Step first, then undo the step if the new time leaves the window. The shown time only
         ' changes when the step is allowed.
         If IsHoursInLimit() = False Then
@@ -90,7 +90,7 @@ Public Class ChangeDateTime
     Private Sub btnHoursPlus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHoursPlus.Click
         AddHour()
         If IsHoursInLimit() = False Then
-            SubstractHour()
+            SubtractHour()
         End If
         CheckMinutes()
     End Sub
@@ -100,13 +100,13 @@ Public Class ChangeDateTime
         ' wrap that leaves the window.
         AddMinute()
         If IsMinutesInLimit() = False Then
-            SubstractMinute()
+            SubtractMinute()
         End If
 
     End Sub
 
     Private Sub btnMinutesMinus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMinutesMinus.Click
-        SubstractMinute()
+        SubtractMinute()
         If IsMinutesInLimit() = False Then
             AddMinute()
         End If
@@ -233,7 +233,7 @@ Public Class ChangeDateTime
         End Select
 
     End Sub
-    Private Sub SubstractHour()
+    Private Sub SubtractHour()
         Select Case CInt(txtHours.Text)
             Case 1
                 txtHours.Text = 12
@@ -295,7 +295,7 @@ Public Class ChangeDateTime
         End If
     End Sub
 
-    Private Sub SubstractMinute()
+    Private Sub SubtractMinute()
         If CInt(txtMinutes.Text) = 0 Then
             txtMinutes.Text = "59"
         Else

@@ -150,7 +150,7 @@ Public Class InvMenu
             Case "Print"
                 Dim oSelectTrack As New SelectTracks
                 SetTaskMenuVars("CARS", My.Settings.AppName + " Print Cars", "PRINTINV", "Print")
-                OpenMlutiTrackFromInvMenu(oSelectTrack, PrintReport, oSelectTrack.UcTrackMultiSelect1, " to Print Cars")
+                OpenMultiTrackFromInvMenu(oSelectTrack, PrintReport, oSelectTrack.UcTrackMultiSelect1, " to Print Cars")
                 oSelectTrack = Nothing
             Case "Charge"
                 Dim oSelectTrack As New SelectTrack
@@ -190,7 +190,7 @@ Public Class InvMenu
         My.Settings.ParentMenu = "MainMenu"
 
     End Sub
-    Private Sub OpenMlutiTrackFromInvMenu(ByVal oOpenForm As System.Windows.Forms.Form, ByVal oNextChild As System.Windows.Forms.Form, _
+    Private Sub OpenMultiTrackFromInvMenu(ByVal oOpenForm As System.Windows.Forms.Form, ByVal oNextChild As System.Windows.Forms.Form, _
                                ByVal cGrid As ucTrackMultiSelect, ByVal sTitle As String)
         'To resolve Acceptance Issues with Memory Usage and Performance
         'fix for an exception. It seems we are trying to open a new menu before ShowList could release the bindings. Hence invalid cast exception.

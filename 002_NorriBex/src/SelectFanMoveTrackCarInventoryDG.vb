@@ -69,7 +69,7 @@ Public Class SelectFanMoveTrackCarInventoryDG
                             Exit Sub
                         Case "MOVEINVTO"
                             maRCMBDataHold = Nothing ' clean out the array
-                            Call Load_MultiDimAray_FromFunction() 'Reload the Movements Made
+                            Call Load_MultiDimArray_FromFunction() 'Reload the Movements Made
                             Dim cf As New Confirmation
                             mclsRCMBFunction.SetInternalEventType("MOVEINVUPDATE")
                             ShowNext(cf, Me)
@@ -114,7 +114,7 @@ Public Class SelectFanMoveTrackCarInventoryDG
                 ShowCloseForm(Me, Me.Owner)
             Case "MOVEINVTO"
                 maRCMBDataHold = Nothing ' clean out the array
-                Call Load_MultiDimAray_FromFunction() 'Reload the Movements Made
+                Call Load_MultiDimArray_FromFunction() 'Reload the Movements Made
                 Dim cf As New Confirmation
                 mclsRCMBFunction.SetInternalEventType("MOVEINVUPDATE")
                 ShowNext(cf, Me)
@@ -178,7 +178,7 @@ Public Class SelectFanMoveTrackCarInventoryDG
                     ShowCloseForm(Me, Me.Owner)
                 Case "MOVEINVTO"
                     maRCMBDataHold = Nothing ' clean out the array
-                    Call Load_MultiDimAray_FromFunction() 'Reload the Movements Made
+                    Call Load_MultiDimArray_FromFunction() 'Reload the Movements Made
                     Dim cf As New Confirmation
                     mclsRCMBFunction.SetInternalEventType("MOVEINVUPDATE")
                     ShowNext(cf, Me)

@@ -1,7 +1,7 @@
 Public Class TimeButton
     Inherits System.Windows.Forms.Button
 
-    Friend WithEvents tUpDown As Timer
+    Friend WithEvents tClock As Timer
 
     Private Sub TimeButton_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 
@@ -15,13 +15,13 @@ Public Class TimeButton
 
     End Sub
 
-    Private Sub tUpDown_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tUpDown.Tick
+    Private Sub tClock_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tClock.Tick
         Me.Text = Format(Now, "hh:mm tt")
     End Sub
 
     Private Sub TimeButton_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        tUpDown.Stop()
-        tUpDown.Dispose()
+        tClock.Stop()
+        tClock.Dispose()
     End Sub
 
     Private Sub InitializeComponent()
@@ -34,10 +34,10 @@ Public Class TimeButton
     End Sub
 
     Public Sub New()
-        tUpDown = New Timer
+        tClock = New Timer
         ' A 100 ms tick shows a minute change within a tenth of a second.
-        tUpDown.Interval = 100
-        tUpDown.Enabled = True
+        tClock.Interval = 100
+        tClock.Enabled = True
     End Sub
 
 End Class

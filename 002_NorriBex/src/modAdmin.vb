@@ -1038,7 +1038,7 @@ Module modAdmin
     End Sub
 
     ''** Routine loads MultiDimAray from the current function
-    Public Sub Load_MultiDimAray_FromFunction()
+    Public Sub Load_MultiDimArray_FromFunction()
         Dim idx As Integer
         Dim iCnt As Int32
 
