@@ -1261,7 +1261,7 @@ Public Class Confirmation
                     ' A line of "    7ABCD  123456" gives 7, "ABCD" and 123456. The first and
                     ' third fields must parse as integers.
                     .SetInt32(1, CInt(lsTempDataLine.Substring(0, 5).Trim))
-                    .SetString(2, CType(lsTempDataLine.Substring(5, 5).Trim, String))
+                    .SetString(2, lsTempDataLine.Substring(5, 5).Trim)
                     .SetInt32(3, CInt(lsTempDataLine.Substring(10, 7).Trim))
                     lrs.Insert(lrower)
                     lsXml = String.Format("{0} <car init='{1}' nbr='{2}'/>", lsXml, lsTempDataLine.Substring(5, 5).Trim, lsTempDataLine.Substring(10, 7).Trim)
@@ -1315,7 +1315,7 @@ Public Class Confirmation
                     lsTempDataLine = CType(Item, String)
                     .SetInt32(0, piFunctionId)
                     .SetInt32(1, CInt(lsTempDataLine.Substring(0, 5).Trim))
-                    .SetString(2, CType(lsTempDataLine.Substring(5, 5).Trim, String))
+                    .SetString(2, lsTempDataLine.Substring(5, 5).Trim)
                     .SetInt32(3, CInt(lsTempDataLine.Substring(10, 7).Trim))
                     lrs.Insert(lrower)
                     lsXml = String.Format("{0} <car init='{1}' nbr='{2}'/>", lsXml, lsTempDataLine.Substring(5, 5).Trim, lsTempDataLine.Substring(10, 7).Trim)

@@ -66,7 +66,7 @@ Public Class ConstructivePlacementInventoryDG
     Private Sub ConstructivePlacementInventoryDG_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim FormControlName As ucCarsForInventoryDG
 
-        Me.Text = String.Format("{0} {1} Cars", CType(My.Settings.AppName, String), mclsRCMBFunction.GetInternalEventDescription.ToString.Trim)
+        Me.Text = String.Format("{0} {1} Cars", My.Settings.AppName, mclsRCMBFunction.GetInternalEventDescription.ToString.Trim)
         FormControlName = Me.UcCarsForInventoryDG1
         CountCheckedButton1.Text = "Select Cars for " + mclsRCMBFunction.GetInternalEventDescription.ToString.Trim
         UcCarsForInventoryDG1.ucPanelTitle = String.Concat("Select Cars for ", mclsRCMBFunction.GetInternalEventDescription.ToString.Trim, " on Track ", mclsRCMBFunction.GetFromTrackID.ToString.Trim, " at Station ", mclsRCMBFunction.GetFromStationName.ToString.Trim)

@@ -23,7 +23,7 @@ Public Class SelectTracks
             ' is connected.
             If Not Comm Is Nothing Then
                 If Comm.Connected Then
-                    CType(Me.CountCheckedButton1, CountCheckedButton).Enabled = True
+                    Me.CountCheckedButton1.Enabled = True
 
                 End If
             End If

@@ -66,7 +66,7 @@ Public Class UpdateMasterFiles
         selectvalues(2) = "Y"
 
         selectframe.SetValues(selectvalues)
-        MultiFormAdjustment(CType(Me, Form))
+        MultiFormAdjustment(Me)
     End Sub
 
     Private Sub cbCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbCancel.Click

@@ -68,10 +68,10 @@ Public Class ucCarsForInventoryDG
             If ucCheckImage = True Then
                 ' The marker column and the image column are shown one at a time.
                 dgvSelect.Columns(dgvSelect.Columns.Count - 1).Visible = False
-                dgvSelect.Columns(CInt(0)).Visible = True
+                dgvSelect.Columns(0).Visible = True
             Else
                 dgvSelect.Columns(dgvSelect.Columns.Count - 1).Visible = True
-                dgvSelect.Columns(CInt(0)).Visible = False
+                dgvSelect.Columns(0).Visible = False
             End If
 
             SetBlockSwitchCols(dgvSelect)
@@ -125,8 +125,8 @@ Public Class ucCarsForInventoryDG
 
     Private Sub ucCarsForInventoryDG_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Any position or size the parent sets is overwritten on every repaint.
-        Me.Top = CInt(3)
-        Me.Left = CInt(10)
+        Me.Top = 3
+        Me.Left = 10
         Me.Size = New Size(765, 472)
     End Sub
 
@@ -183,10 +183,10 @@ Public Class ucCarsForInventoryDG
 
         If ucCheckImage = True Then
             dgvSelect.Columns(dgvSelect.Columns.Count - 1).Visible = False
-            dgvSelect.Columns(CInt(0)).Visible = True
+            dgvSelect.Columns(0).Visible = True
         Else
             dgvSelect.Columns(dgvSelect.Columns.Count - 1).Visible = True
-            dgvSelect.Columns(CInt(0)).Visible = False
+            dgvSelect.Columns(0).Visible = False
         End If
     End Sub
 
