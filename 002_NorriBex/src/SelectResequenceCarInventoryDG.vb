@@ -331,22 +331,22 @@ Public Class SelectResequenceCarInventoryDG
 
         dstDataWorking.AcceptChanges() ' Commit changes to dstWorkingCompare
         maRCMBDataHold = Nothing
-        Dim j As New Confirmation
+        Dim frmConfirm As Confirmation
         ' The internal event type is switched for the confirmation screen and restored afterwards
         ' so this screen keeps its own mode.
         Dim sInternalType As String = mclsRCMBFunction.GetInternalEventType.ToString.Trim
 
         Load_MultiDimArray_FromResequence()
 
-        j = New Confirmation
+        frmConfirm = New Confirmation
         mclsRCMBFunction.SetPathTitle(String.Format("{0} Resequence Confirmation", My.Settings.AppName))
         mclsRCMBFunction.SetInternalEventType("RESEQUENCEINVUPDATE")
 
         Cursor.Current = Cursors.Default
-        ShowNext(j, Me)
+        ShowNext(frmConfirm, Me)
         Me.Show()
         Me.Activate()
-        j = Nothing
+        frmConfirm = Nothing
 
         mclsRCMBFunction.SetInternalEventType(sInternalType)
 

@@ -43,7 +43,7 @@ Public Class SelectTracks
     End Sub
 
     Private Sub CountCheckedButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CountCheckedButton1.Click
-        Dim CountChildWindow As Form
+        Dim frmNext As Form
         Dim strFunction As String
         If txtSelCount.Text = "0" Then
             Exit Sub
@@ -61,10 +61,9 @@ Public Class SelectTracks
         End Select
 
         If My.Settings.NextChildWindow IsNot Nothing Then
-            CountChildWindow = New Form
-            CountChildWindow = My.Settings.NextChildWindow
-            ShowNext(CountChildWindow, Me)
-            CountChildWindow = Nothing
+            frmNext = My.Settings.NextChildWindow
+            ShowNext(frmNext, Me)
+            frmNext = Nothing
         End If
 
         ' Runs whether or not a next window was shown.

@@ -95,7 +95,6 @@ Public Class ucStationGridList
                     ShowOwner(Me.ParentForm.Owner)
                     ShowCloseForm(Me.ParentForm, Me.ParentForm.Owner)
                 Case Else
-                    frmNext = New Form
                     frmNext = My.Settings.NextChildWindow
                     ShowNext(frmNext, Me.ParentForm)
                     ResetChildWindow()

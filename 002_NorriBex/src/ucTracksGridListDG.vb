@@ -152,8 +152,7 @@ Public Class ucTracksGridListDG
         modAdmin.ResetChildWindow()
         ' When no next window is set, the click records the track but opens nothing.
         If My.Settings.NextChildWindow IsNot Nothing Then
-            Dim LoadForm As New Form
-            LoadForm = My.Settings.NextChildWindow
+            Dim LoadForm As Form = My.Settings.NextChildWindow
             modAdmin.ShowNext(LoadForm, Me.ParentForm)
             If Not Me.ParentForm Is Nothing Then
                 Me.ParentForm.Show()
