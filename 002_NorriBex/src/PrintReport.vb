@@ -60,9 +60,9 @@ Public Class PrintReport
         ' table empty and Accept disabled.
         Select Case mclsRCMBFunction.GetInternalEventType.ToString.ToUpper
             Case "PRINTINV"
-                dt = clsmobileio.GetReportList(1)
+                dt = clsmobileio.GetReportList(ReportType.SwitchList)
             Case "PRINTTRAIN"
-                dt = clsmobileio.GetReportList(2)
+                dt = clsmobileio.GetReportList(ReportType.TrainList)
         End Select
         If dt Is Nothing OrElse dt.Rows.Count = 0 Then
             btnAccept.Enabled = False
@@ -84,9 +84,9 @@ Public Class PrintReport
         Dim dt As DataTable = Nothing
         Select Case mclsRCMBFunction.GetInternalEventType.ToString.ToUpper
             Case "PRINTINV"
-                dt = clsmobileio.GetReportDefaults(1)
+                dt = clsmobileio.GetReportDefaults(ReportType.SwitchList)
             Case "PRINTTRAIN"
-                dt = clsmobileio.GetReportDefaults(2)
+                dt = clsmobileio.GetReportDefaults(ReportType.TrainList)
         End Select
         ' Only the first defaults row is read. The overrule flag decides whether the crew may
         ' change the hazmat choice; with no defaults it starts unchecked and editable.

@@ -83,7 +83,7 @@ Public Class UpdateMasterFiles
 
     Private Sub cbOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbOK.Click
         Dim rownum As Integer
-        Dim remitemtotal As Integer = 0
+        Dim iMasterFiles As Integer = 0
 
         For rownum = 0 To (dgvOptions.Rows.Count - 1)
             ' Column 2 holds the Y/N flag that drives the update; the image in column 0 only shows
@@ -94,23 +94,23 @@ Public Class UpdateMasterFiles
                 ' Codes selected gives 1 + 8 = 9.
                 Select Case rownum
                     Case 0 'Route/Stations
-                        remitemtotal = remitemtotal + &H1
+                        iMasterFiles = iMasterFiles + MasterFileIndicator.Stations
 
                     Case 1 'Tracks
-                        remitemtotal = remitemtotal + &H2
+                        iMasterFiles = iMasterFiles + MasterFileIndicator.Tracks
 
                     Case 2 'Bad Ordered Codes
-                        remitemtotal = remitemtotal + &H4
+                        iMasterFiles = iMasterFiles + MasterFileIndicator.BadOrderCodes
 
                     Case 3 'Charge Codes
-                        remitemtotal = remitemtotal + &H8
+                        iMasterFiles = iMasterFiles + MasterFileIndicator.ChargeCodes
                 End Select
             End If
         Next rownum
 
         ' Warn whenever the Stations bit (1) or the Tracks bit (2) is set, whatever else is
         ' chosen.
-        If ((remitemtotal And &H1) = &H1 OrElse (remitemtotal And &H2) = &H2) Then
+        If ((iMasterFiles And MasterFileIndicator.Stations) = MasterFileIndicator.Stations OrElse (iMasterFiles And MasterFileIndicator.Tracks) = MasterFileIndicator.Tracks) Then
             GenericMsgOK("NOTE: You must update Inventory when station/tracks are updated.", My.MySettings.Default.AppName)
         End If
 
@@ -118,7 +118,7 @@ Public Class UpdateMasterFiles
 
         ' The form is already closed and disposed when the refresh starts, so nothing after
         ' CloseMe may touch this form's controls.
-        modMain.UpdateMasterFiles(My.MySettings.Default.road, remitemtotal, False)
+        modMain.UpdateMasterFiles(My.MySettings.Default.road, iMasterFiles, False)
     End Sub
 
     Private Sub CloseMe()
