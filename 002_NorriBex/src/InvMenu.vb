@@ -12,10 +12,10 @@ Public Class InvMenu
     Private Sub InvMenu_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' These values are reset each time the menu regains focus, so a task that returns here
         ' does not leave its own settings behind.
-        My.Settings.NextChildWindow = Me ' APPL-620 This is the form that gets opened next
+        My.Settings.NextChildWindow = Me ' This is the form that gets opened next
         My.Settings.ParentMenu = "MainMenu"
         ResetChildWindow()
-        EndUseRCMBFunction()    'APPL-1288 Reinitialize NIF data when moving between tasks
+        EndUseRCMBFunction()    ' Reinitialize NIF data when moving between tasks
         EndUseOrderedListArrayINV()
     End Sub
     Private Sub InvMenu_FormClosing(sender As System.Object, e As _
@@ -26,11 +26,11 @@ Public Class InvMenu
         End If
     End Sub
     Private Sub InvMenu_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        Me.Text = String.Format("{0} Select an Action to Work with Inventory", My.Settings.AppName)   ' APPL-620 append form title to application name
+        Me.Text = String.Format("{0} Select an Action to Work with Inventory", My.Settings.AppName)   ' append form title to application name
         ' The " X" in the label text is replaced by a space and the trimmed station name; if the
         ' text has no " X", it stays as it is.
-        lblstation.Text = Replace(lblstation.Text, " X", " " + mclsRCMBFunction.GetFromStationName.ToString.Trim) 'APPL-1409
-        MultiFormAdjustment(Me) 'APPL-1163 Added for tablet resolution issues
+        lblstation.Text = Replace(lblstation.Text, " X", " " + mclsRCMBFunction.GetFromStationName.ToString.Trim)
+        MultiFormAdjustment(Me) ' for the tablet's resolution
         LoadButtons()
     End Sub
     Private Sub LoadButtons()
@@ -69,7 +69,7 @@ Public Class InvMenu
         If (iLevel And &H80) = &H80 Then
             LoadInvButtons("Store")
         End If
-        ' APPL-1253 Trace is always available
+        ' Trace is always available
         LoadInvButtons("Trace")
         If (iLevel And &H100) = &H100 Then
             LoadInvButtons("Print")
@@ -82,7 +82,7 @@ Public Class InvMenu
 
     Public Sub OnRowClick(ByVal iRow As Integer)
         If iRow < 0 Then Exit Sub
-        EndUseOrderedListArrayINV()   'APPL-1403  Moved next two lines out of the case statement
+        EndUseOrderedListArrayINV()
         ' The trim lets a caption with trailing spaces still match its case below.
         Dim sTaskName As String = dgvSelect(0, iRow).Value.ToString.Trim
         ' These cases must match the captions passed to LoadInvButtons exactly; a row with any
@@ -175,17 +175,17 @@ Public Class InvMenu
             cGrid.ucGridTitle = "Select Track at Station " + mclsRCMBFunction.GetFromStationName.ToString().Trim + sTitle
         End If
 
-        My.Settings.NextChildWindow = oNextChild 'APPL-620 This is the form that gets opened next
+        My.Settings.NextChildWindow = oNextChild ' This is the form that gets opened next
         ' The next form sees this menu as its parent only while ShowNext runs; the value goes back
         ' to MainMenu afterwards.
         My.Settings.ParentMenu = Me.Name
         ShowNext(oOpenForm, Me)
-        Me.Show()   ' APPL-609 Display form even if it was closed by previous action
+        Me.Show()   ' Display form even if it was closed by previous action
         Me.Activate()
         oOpenForm = Nothing
         oNextChild = Nothing
         cGrid = Nothing
-        EndUseRCMBFunction()    'APPL-1288 Reinitialize NIF data when moving between tasks
+        EndUseRCMBFunction()    ' Reinitialize NIF data when moving between tasks
         EndUseOrderedListArrayINV()
         My.Settings.ParentMenu = "MainMenu"
 
@@ -199,17 +199,17 @@ Public Class InvMenu
             cGrid.ucGridTitle = "Select Track(s) at Station " + mclsRCMBFunction.GetFromStationName.ToString().Trim + sTitle
         End If
 
-        My.Settings.NextChildWindow = oNextChild 'APPL-620 This is the form that gets opened next
+        My.Settings.NextChildWindow = oNextChild ' This is the form that gets opened next
         ' The next form sees this menu as its parent only while ShowNext runs; the value goes back
         ' to MainMenu afterwards.
         My.Settings.ParentMenu = Me.Name
         ShowNext(oOpenForm, Me)
-        Me.Show()   ' APPL-609 Display form even if it was closed by previous action
+        Me.Show()   ' Display form even if it was closed by previous action
         Me.Activate()
         oOpenForm = Nothing
         oNextChild = Nothing
         cGrid = Nothing
-        EndUseRCMBFunction()    'APPL-1288 Reinitialize NIF data when moving between tasks
+        EndUseRCMBFunction()    ' Reinitialize NIF data when moving between tasks
         EndUseOrderedListArrayINV()
         My.Settings.ParentMenu = "MainMenu"
 

@@ -20,14 +20,14 @@ Public Class StoreInventory
 
         ' Any text other than exactly "0", including empty text, enables the store button.
         If Me.txtSelCount.Text <> "0" Then
-            Me.CountCheckedButton1.Text = "Store " & Me.txtSelCount.Text & " Selected Cars" ''Changed for 3.4.2.113. 12/11/11
+            Me.CountCheckedButton1.Text = "Store " & Me.txtSelCount.Text & " Selected Cars"
 
             Me.CountCheckedButton1.Enabled = True
 
             Me.UcCarsForInventoryDG1.CheckAllButtonDG1.Text = "Clear All Cars"
 
         Else
-            Me.CountCheckedButton1.Text = "Select Cars to Store"    ''Changed for 3.4.2.113. 12/11/11
+            Me.CountCheckedButton1.Text = "Select Cars to Store"
             Me.CountCheckedButton1.Enabled = False
         End If
 
@@ -58,7 +58,7 @@ Public Class StoreInventory
         Me.Text = String.Format("{0} Store Cars", My.Settings.AppName)
 
         ' The title is rebuilt from the current track and station on every load.
-        UcCarsForInventoryDG1.ucPanelTitle = "Select Cars to Store on Track " & mclsRCMBFunction.GetFromTrackID().ToString.Trim.ToUpper & " at Station " & mclsRCMBFunction.GetFromStationName().ToString.Trim.ToUpper ''Changed for 3.4.2.113. 12/11/11
+        UcCarsForInventoryDG1.ucPanelTitle = "Select Cars to Store on Track " & mclsRCMBFunction.GetFromTrackID().ToString.Trim.ToUpper & " at Station " & mclsRCMBFunction.GetFromStationName().ToString.Trim.ToUpper
 
         Call MultiFormAdjustment(Me)
 
