@@ -89,9 +89,9 @@ Friend Module ProgramHarness
         Return Nothing
     End Function
 
-    ''' <summary>Waits until the screen of type T is shown, and returns it.</summary>
+    ''' <summary>Waits until the screen of type T is shown and loaded, and returns it.</summary>
     Friend Function WaitScreen(Of T As Form)(Optional ByVal seconds As Integer = 20) As T
-        Assert.True(WaitFor(Function() Screen(Of T)() IsNot Nothing AndAlso Screen(Of T)().IsHandleCreated, seconds), GetType(T).Name & " not shown" & State())
+        Assert.True(WaitFor(Function() Screen(Of T)() IsNot Nothing AndAlso Loaded(Screen(Of T)()), seconds), GetType(T).Name & " not shown" & State())
         Return Screen(Of T)()
     End Function
 

@@ -50,6 +50,11 @@ Friend Module TestSupport
                String.Join(",", rows.Where(Function(r) r.Selected).Select(Function(r) r.Index))
     End Function
 
+    ''' <summary>Whether the screen's Load has run: Mono makes a form visible, with its handle, before its Load.</summary>
+    Friend Function Loaded(ByVal f As Form) As Boolean
+        Return f.IsHandleCreated AndAlso CBool(GetType(Form).GetProperty("IsLoaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+    End Function
+
     ''' <summary>The screens open on the test's thread, oldest first.</summary>
     Friend Function Mine() As List(Of Form)
         Return Screens().FindAll(Function(f) Not f.InvokeRequired)

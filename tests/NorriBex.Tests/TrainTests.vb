@@ -527,7 +527,7 @@ Public Class TrainTests
     ''' <summary>Gives the next answer to its screen once that screen is the newest one shown.</summary>
     Private Sub answerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answerer.Tick
         If steps.Count = 0 Then Return
-        Dim shown As List(Of Form) = Mine().FindAll(Function(f) f.Visible AndAlso f.IsHandleCreated)
+        Dim shown As List(Of Form) = Mine().FindAll(Function(f) f.Visible AndAlso Loaded(f))
         If shown.Count > 0 AndAlso steps(0).Key.IsInstanceOfType(shown(shown.Count - 1)) AndAlso steps(0).Value(shown(shown.Count - 1)) Then
             steps.RemoveAt(0)
             lastStep = Date.Now
