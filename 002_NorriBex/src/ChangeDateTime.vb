@@ -18,36 +18,34 @@ Public Class ChangeDateTime
         'TIME BASED ON CONFIRMATION DATE
         txtHours.Text = CInt(Format(mdConfirmationDateTime, "hh"))
         txtMinutes.Text = Format(mdConfirmationDateTime, "mm")
-        ' This takes the last two characters of the culture-formatted date. It only works where
-        ' that string ends with the AM/PM designator.
-        txtNotation.Text = UCase(Microsoft.VisualBasic.Right(mdConfirmationDateTime.ToString, 2))
+        ' AM or PM whatever the culture, as the buttons and the checks below compare with "AM".
+        txtNotation.Text = mdConfirmationDateTime.ToString("tt", System.Globalization.CultureInfo.InvariantCulture)
 
         'CALENDAR DATE VALUES SET IN SETTINGS
-        If iTotalMinutes = 0 Then
-            ' Formatting to a date-only string drops the time of day, so the edge days are fully
-            ' selectable. With a 4-hour limit at 10 PM, the next day is the maximum.
-            ctrlCalendar.MaxDate = Format(Now.AddYears(10), "M/dd/yyyy")
-            ctrlCalendar.MinDate = Format(Now.AddYears(-10), "M/dd/yyyy")
+        If iTotalMinutes <= 0 Then
+            ' .Date drops the time of day, so the edge days are fully selectable. With a 4-hour
+            ' limit at 10 PM, the next day is the maximum.
+            ctrlCalendar.MaxDate = Now.AddYears(10).Date
+            ctrlCalendar.MinDate = Now.AddYears(-10).Date
         Else
-            ctrlCalendar.MaxDate = Format(Now.AddMinutes(iTotalMinutes), "M/dd/yyyy")
-            ctrlCalendar.MinDate = Format(Now.AddMinutes(iTotalMinutes * -1), "M/dd/yyyy")
+            ctrlCalendar.MaxDate = Now.AddMinutes(iTotalMinutes).Date
+            ctrlCalendar.MinDate = Now.AddMinutes(iTotalMinutes * -1).Date
         End If
 
         ' SetDate must come after MinDate and MaxDate are set. The designer's fixed range could
         ' otherwise reject the date.
         ' A day chosen earlier that has since left the range gives way to today.
         If mdConfirmationDateTime.Date < ctrlCalendar.MinDate OrElse mdConfirmationDateTime.Date > ctrlCalendar.MaxDate Then mdConfirmationDateTime = Now.Date + mdConfirmationDateTime.TimeOfDay
-        ctrlCalendar.SetDate(Format(mdConfirmationDateTime, "M/dd/yyyy"))
+        ctrlCalendar.SetDate(mdConfirmationDateTime.Date)
 
         MultiFormAdjustment(Me)
 
     End Sub
 
     Private Sub btnAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAccept.Click
-        ' CStr of the midnight-only selection gives just the date, so CDate parses text like "date
-        ' 8:05 PM" in the current culture.
-        Dim zfDate As String = CStr(ctrlCalendar.SelectionStart) + " " + txtHours.Text + ":" + txtMinutes.Text + " " + txtNotation.Text
-        mdConfirmationDateTime = CDate(zfDate)
+        ' Text like "12/17/2026 8:05 PM", written and parsed in the invariant culture.
+        Dim zfDate As String = ctrlCalendar.SelectionStart.ToString("d", System.Globalization.CultureInfo.InvariantCulture) + " " + txtHours.Text + ":" + txtMinutes.Text + " " + txtNotation.Text
+        mdConfirmationDateTime = Date.Parse(zfDate, System.Globalization.CultureInfo.InvariantCulture)
 
         ShowOwner(Me.Owner)
         ShowCloseForm(Me, Me.Owner)
@@ -162,6 +160,9 @@ Public Class ChangeDateTime
     End Sub
 
     Private Sub CheckMinutes()
+        ' A time whole hours outside the window (kept while the screen stood open) is first brought
+        ' back to the limit hour, so the minutes below stay between 0 and 59.
+        CheckHours()
         If iTotalMinutes > 0 Then
             Dim zfDateConfirmation As DateTime
             Dim zfDateNow As DateTime
@@ -195,7 +196,7 @@ Public Class ChangeDateTime
                 Case Is = 0
                     txtMinutes.Text = "00"
                 Case Is > 59
-                    txtMinutes.Text = Format(iMinutes - 59, "00")
+                    txtMinutes.Text = Format(iMinutes - 60, "00")
                 Case Else
                     txtMinutes.Text = Format(iMinutes, "00")
             End Select

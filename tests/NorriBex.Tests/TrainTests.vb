@@ -391,6 +391,53 @@ Public Class TrainTests
     End Sub
 
     <Fact>
+    Public Sub ChangeDateTime_AnHourStepFromATimeHoursPastTheLimit_GivesTheTimeAtTheLimit()
+        ' With a limit of 1 hour, a time about 11 hours away (as one kept while the screen stood
+        ' open): the refused step leaves hours and minutes at the limit.
+        Dim late As Boolean = Date.Now.Hour < 12
+        Pick("Depart Train")
+        Answer(Of Confirmation)(Sub(c)
+                                    NorriBex.My.MySettings.Default.TimeAdjustmentHours = "1"
+                                    c.btnDate.PerformClick()
+                                End Sub)
+        Answer(Of ChangeDateTime)(Sub(d)
+                                      d.txtHours.Text = If(late, "11", "1")
+                                      d.txtNotation.Text = If(late, "PM", "AM")
+                                      d.btnHoursMinus.PerformClick()
+                                      d.btnAccept.PerformClick()
+                                      said.Add(Format(mdConfirmationDateTime, "yyyy-MM-dd HH:mm"))
+                                      said.Add(Format(Date.Now.AddHours(If(late, 1, -1)), "yyyy-MM-dd HH:mm"))
+                                  End Sub)
+        Accept()
+        Leave()
+        Work(1001)
+
+        Assert.Equal(said(1), said(0))
+        Assert.Equal("Train Departed", said(2))
+    End Sub
+
+    <Fact>
+    Public Sub ChangeDateTime_OnADayFirstDevice_WithNoLimit_TakesTheDayAndTimeSet()
+        ' A negative limit, like zero, lifts the limit (the calendar then offers the day after
+        ' tomorrow); en-GB writes dates day first and times in 24 hours.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Pick("Depart Train")
+            ChangeDay(-2, "11", "PM", Date.Today.AddDays(2))
+            Accept()
+            Leave()
+            Work(1001)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+
+        Dim later As String = Format(Date.Today.AddDays(2), "yyyy-MM-dd 23:00")
+        Assert.Equal({later, "Train Departed"}, said)
+        Assert.Equal(later, Format(CDate(Rows("select EventDateTime from FunctionHeader")), "yyyy-MM-dd HH:00"))
+    End Sub
+
+    <Fact>
     Public Sub Lists_ATapOnAnyColumnHeader_SortsTheTrainListAndItsCars_AndOnSelLeavesTheTicks()
         ' Reported with the track and car lists: a header tap ended every window (Mono matches a
         ' column's binding name to the query's column with case), and so did one on "Sel".
