@@ -211,8 +211,8 @@ Public Class Login
             Else
                 Dim msg As String = "<login uid='{0}' pwd='{1}' ver='{2}' host='{3}' />"
                 SendMessage(String.Format(msg, _
-                     Me.txtuserid.Text.Trim, _
-                     Me.txtpassword.Text.Trim, _
+                     EncodeForXml(Me.txtuserid.Text.Trim), _
+                     EncodeForXml(Me.txtpassword.Text.Trim), _
                     System.Windows.Forms.Application.ProductVersion.Trim, HostName))
             End If
 

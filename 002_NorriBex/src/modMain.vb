@@ -959,7 +959,7 @@ Module modMain
             If bInitialLogin Then
                 ShowMessageonLogin(String.Empty)
             Else
-                SendMessage(String.Format("<login uid='{0}' pwd='{1}' ver='{2}' host='{3}' />", UserName, UserPWD, Application.ProductVersion.Trim, HostName))
+                SendMessage(String.Format("<login uid='{0}' pwd='{1}' ver='{2}' host='{3}' />", EncodeForXml(UserName), EncodeForXml(UserPWD), Application.ProductVersion.Trim, HostName))
             End If
         Else
 

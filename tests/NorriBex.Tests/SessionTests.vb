@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Login, roads, logout and the message queue (N1-N6), run from the program's Sub Main against the
-''' back-office stand-in (users crew1: road NRX; crew2: roads NRX and SLR).
+''' back-office stand-in (users crew1: road NRX; crew2: roads NRX and SLR; crew3: road NRX, with an
+''' ampersand in its password).
 ''' </summary>
 <Collection("Program")>
 Public Class SessionTests
@@ -161,6 +162,16 @@ Public Class SessionTests
         ConnectToServer()
         Assert.True(WaitFor(Function() Comm.Connected AndAlso Comm.SessionId <> "" AndAlso Comm.SessionId <> session))
         Assert.Equal("Connected", Read(LoginScreen(), Function() LoginScreen.lblConnectionStatus.Text))
+    End Sub
+
+    <Fact>
+    Public Sub N5_APasswordWithAnAmpersand_LogsIn_AndLogsInAgainOnANewConnection()
+        FreshDevice()
+        LogIn("crew3", "crew3&pw")
+        Dim session As String = Comm.SessionId
+
+        ConnectToServer()
+        Assert.True(WaitFor(Function() Comm.Connected AndAlso Comm.SessionId <> "" AndAlso Comm.SessionId <> session))
     End Sub
 
     <Fact>
