@@ -81,7 +81,9 @@ Public Class ChangeDateTime
             AddHour()
         End If
         ' An hour step can leave the minutes past the limit within the edge hour, so the minutes
-        ' are re-clamped.
+        ' are re-clamped. A time whole hours outside the window (kept while the screen stood open)
+        ' is first brought back to the limit hour, as AMPM does, so the minutes stay 0 to 59.
+        CheckHours()
         CheckMinutes()
     End Sub
 
@@ -90,6 +92,7 @@ Public Class ChangeDateTime
         If IsHoursInLimit() = False Then
             SubtractHour()
         End If
+        CheckHours()
         CheckMinutes()
     End Sub
 
@@ -160,9 +163,6 @@ Public Class ChangeDateTime
     End Sub
 
     Private Sub CheckMinutes()
-        ' A time whole hours outside the window (kept while the screen stood open) is first brought
-        ' back to the limit hour, so the minutes below stay between 0 and 59.
-        CheckHours()
         If iTotalMinutes > 0 Then
             Dim zfDateConfirmation As DateTime
             Dim zfDateNow As DateTime
